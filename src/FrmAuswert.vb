@@ -110,7 +110,7 @@ Partial Public Class FrmAuswert
 
         If Auftrag.Fehler <> 0 Then
             ' Versorger is reused here to hold the error text, cut to LenFehlerText characters.
-            Versorger = Left(Auftrag.FehlerText, Auftrag.LenFehlerText)
+            Versorger = VB.Left(Auftrag.FehlerText, Auftrag.LenFehlerText)
             MessageBox.Show(Versorger, "Auswertefehler", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Dim Form As New FrmAnzeigeS
@@ -149,7 +149,7 @@ Partial Public Class FrmAuswert
         Auftrag.LenZiel = Len(Trim(Auftrag.Ziel))
 
         ' Sicherheitsabfrage wg Überschreiben
-        If FileExist(Left(Auftrag.Ziel, Auftrag.LenZiel)) Then
+        If FileExist(VB.Left(Auftrag.Ziel, Auftrag.LenZiel)) Then
             ' The prompt shows the short file name, not the full path.
             If MessageBox.Show("Export-Datei " + Ziel + " ist bereits vorhanden," + vbLf + "Überschreiben ?", "Konvertierung", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 Exit Sub
@@ -174,7 +174,7 @@ Partial Public Class FrmAuswert
         End If
 
         If Auftrag.Fehler <> 0 Then
-            Ziel = Left(Auftrag.FehlerText, Auftrag.LenFehlerText)
+            Ziel = VB.Left(Auftrag.FehlerText, Auftrag.LenFehlerText)
             MessageBox.Show(Ziel, "Exportfehler", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             ' Success is reported only if the target file really exists afterwards.

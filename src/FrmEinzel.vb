@@ -2,14 +2,13 @@ Option Strict Off
 Option Explicit On
 
 Imports MoTe.MoteKundenListe
-Imports MoTe.Mote
 
 Friend Class FrmEinzel
     Inherits System.Windows.Forms.Form
 	Private _pMoteKuLi As MoTe.MoteKundenListe.MoTeKuLi = Nothing
 
     Private _frmKunEdit As FrmKunEdit = Nothing
-	Private _ctrlZeitraum As MoTe.Mote.UsrCtrl_Zeitraum
+	Private _ctrlZeitraum As UsrCtrl_Zeitraum
 
 	Private Sub FrmEinzel_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 

@@ -445,7 +445,7 @@ WriteFehlerFileFehlerFile:
     ''' </summary>
     Private Function CheckBatterieVorh() As Boolean
         CheckBatterieVorh = True
-        If (Len(IndexSatz.BattKap) > 1 And Left(IndexSatz.BattKap, 1) <> "?" And Left(IndexSatz.BattKap, 1) <> " ") _
+        If (Len(IndexSatz.BattKap) > 1 And Strings.Left(IndexSatz.BattKap, 1) <> "?" And Strings.Left(IndexSatz.BattKap, 1) <> " ") _
          Or (Len(IndexSatz.BattX) = 8 And IndexSatz.BattX <> "--------") Then
             Exit Function
         End If

@@ -966,9 +966,9 @@ Module ModAbruf
                     bOk = True
                     MeldToMop(sMopDatei)
                 Case 1
-                    bOk = IndexToRenradex(FAbruf.Kanal, FAbruf.Intervall, 1)
+                    bOk = IndexToChemnitz(FAbruf.Kanal, FAbruf.Intervall, 1)
                 Case Else
-                    bOk = IndexToRenradex(FAbruf.Kanal, FAbruf.Intervall, 2)
+                    bOk = IndexToChemnitz(FAbruf.Kanal, FAbruf.Intervall, 2)
             End Select
             ' An index error stops here, after the naming step has already run. Only types 0-3 go
             ' on to the spreadsheet evaluation.
@@ -2033,7 +2033,7 @@ Module ModAbruf
                               "Ab sofort werden alle Telegramme im Daten-" & vbCrLf &
                               "verarbeitungsformat 'MOP32' abgespeichert!", MsgBoxStyle.Information)
                 ' Switches to naming 1 at once, so the Select Case in AbrufKanal uses
-                ' IndexToRenradex for this very telegram.
+                ' IndexToChemnitz for this very telegram.
                 Einst.Namensgebung = 1
                 Return ""
             End If

@@ -297,7 +297,7 @@ Public Module ModAuswert
         Dim i2 As Short = Val(CStr(Month(Now)))
         If i2 > 9 Then lab = lab & Chr(Asc("A") + (i2 - 10)) Else lab = lab & Chr(Asc("0") + i2)
 
-        i2 = Val(CStr(Day(Now)))
+        i2 = Val(CStr(DateAndTime.Day(Now)))
         If i2 > 9 Then lab = lab & Chr(Asc("A") + (i2 - 10)) Else lab = lab & Chr(Asc("0") + i2)
         lab = System.IO.Path.Combine(Einst.VDaten, lab)
 

@@ -1,4 +1,4 @@
-Namespace Mote
+Namespace Global.MoTe
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class UsrCtrl_Zeitraum
     Inherits System.Windows.Forms.UserControl

@@ -1,4 +1,4 @@
-Namespace Mote
+Namespace Global.MoTe
 Public Class UsrCtrl_Zeitraum
 
     Private Sub CmdDatumInit_Click(eventSender As System.Object, eventArgs As System.EventArgs) Handles CmdDatumInit.Click

@@ -1,0 +1,69 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one UI thread. Message boxes that open meanwhile are answered from a queue
+''' (OK when it is empty) and their texts kept; other forms that open are handed to BeiFormular.
+''' </summary>
+Friend Module Gui
+    Private ReadOnly _auftraege As New BlockingCollection(Of Action)
+    Private _thread As Thread
+    Public ReadOnly Meldungen As New List(Of String)
+    Public ReadOnly Antworten As New Queue(Of DialogResult)
+    Public BeiFormular As Action(Of Form)
+
+    Public Sub Lauf(ByVal aktion As Action)
+        If _thread Is Nothing Then
+            _thread = New Thread(Sub()
+                                     For Each a As Action In _auftraege.GetConsumingEnumerable()
+                                         a()
+                                     Next
+                                 End Sub)
+            _thread.SetApartmentState(ApartmentState.STA)
+            _thread.IsBackground = True
+            _thread.Start()
+        End If
+        Dim fehler As Exception = Nothing
+        Using fertig As New ManualResetEventSlim()
+            _auftraege.Add(Sub()
+                               Dim gesehen As New HashSet(Of Form)
+                               Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+                                   AddHandler t.Tick, Sub() Pruefen(gesehen)
+                                   t.Start()
+                                   Try
+                                       aktion()
+                                   Catch ex As Exception
+                                       fehler = ex
+                                   End Try
+                                   t.Stop()
+                               End Using
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   f.Dispose()
+                               Next
+                               Antworten.Clear()
+                               BeiFormular = Nothing
+                               fertig.Set()
+                           End Sub)
+            If Not fertig.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("UI-Thread hängt")
+        End Using
+        If fehler IsNot Nothing Then Throw New Exception(fehler.Message, fehler)
+    End Sub
+
+    Public Function LaufMit(Of T)(ByVal f As Func(Of T)) As T
+        Dim r As T
+        Lauf(Sub() r = f())
+        Return r
+    End Function
+
+    Private Sub Pruefen(ByVal gesehen As HashSet(Of Form))
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Meldungen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = If(Antworten.Count > 0, Antworten.Dequeue(), DialogResult.OK)
+            ElseIf gesehen.Add(f) AndAlso BeiFormular IsNot Nothing Then
+                BeiFormular(f)
+            End If
+        Next
+    End Sub
+End Module
