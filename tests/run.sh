@@ -1,7 +1,17 @@
 #!/usr/bin/env bash
-# Builds MoTe, its stand-ins and the tests, then runs the tests under Mono (needs a display).
+# Builds MoTe, its stand-ins and the tests, then runs the tests under Mono. Without a DISPLAY it
+# starts Xvfb with a window manager (forms get activated only under one).
 set -eo pipefail
 cd "$(dirname "$0")/.."
+if [ -z "$DISPLAY" ]; then
+  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  pids=$!
+  export DISPLAY=:97
+  sleep 2
+  matchbox-window-manager -use_titlebar no >/dev/null 2>&1 &
+  pids="$pids $!"
+  trap 'kill $pids' EXIT
+fi
 dotnet build tests/MoTe.Tests.vbproj -nologo -v quiet
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e

@@ -1,0 +1,97 @@
+Imports MoTe.MoteKundenListe
+
+Public Class KundenTests
+    Private Shared Function Ordner() As String
+        Dim s As String = Path.Combine(Path.GetTempPath(), "MoTeKunden_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(s)
+        File.WriteAllLines(Path.Combine(s, "KUNDEN.CSV"), {
+            "S01;Nordwerk;0401234;123456;VC2;1;0;1;1;0;0;1;1;0",
+            "S02;Südwerk;127.0.0.1:4711;000000;MAZ;2;3;0;1;1;0;0;0;1",
+            "S03;Westwerk;0405678;000000;SU2;1;0;0;1;0;0;0;0;0"})
+        Return s
+    End Function
+
+    <Fact>
+    Public Sub KundenlisteAnzeigenFiltertMarkiertUndSpeichert()
+        Dim sPfad As String = Ordner()
+        Gui.Meldungen.Clear()
+        Gui.Lauf(Sub()
+                     ModKunden.KunIni(sPfad)
+                     Dim f As New FrmKunden(sPfad, "", 2)
+                     f.Show()
+                     Application.DoEvents()
+                     ' Die Lizenzzahl 2 begrenzt die Tabelle
+                     Assert.Equal("2", f.LabAnzahl.Text)
+                     f.tbSearch.Text = "nord"
+                     Assert.Equal("1", f.LabAnzahl.Text)
+                     f.tbSearch.Text = ""
+                     f.BefMarkAll.PerformClick()
+                     f.BefNeu.PerformClick()
+                     f.BefSpeichern.PerformClick()
+                 End Sub)
+        Assert.Contains("Anzahl Kunden ist auf 2 begrenzt", Gui.Meldungen)
+        ModKunden.KunCsvLaden(Path.Combine(sPfad, "KUNDEN.CSV"), 10)
+        Assert.Equal(2, ModKunden.KunTab.Count)
+        Assert.True(ModKunden.KunTab.All(Function(k) k.Mark))
+        Dim s2 As KundenTyp = ModKunden.KunTab(1)
+        Assert.Equal({"S02", "Südwerk", "127.0.0.1:4711", "000000", "MAZ", "2", "3"}, {s2.Kenn, s2.Name, s2.TelNr, s2.Pass, s2.Ger, s2.MIni.ToString(), s2.Sr.ToString()})
+        Assert.Equal({False, True, True, False, False, False}, s2.Kan)
+    End Sub
+
+    <Fact>
+    Public Sub KunTabSetQuitCallsMarkedOrAll()
+        ModKunden.KunIni(Ordner())
+        ModKunden.KunTab.Add(New KundenTyp With {.Mark = True, .MIni = 2})
+        ModKunden.KunTab.Add(New KundenTyp With {.Mark = False})
+        ModKunden.KunTabSetQuit(True)
+        Assert.Equal({102S, 32S}, ModKunden.KunTab.Select(Function(k) k.Quit))
+        Assert.Equal(2S, ModKunden.KunTabGet1MIni(True))
+        ModKunden.KunTabSetQuit(False)
+        Assert.Equal({102S, 102S}, ModKunden.KunTab.Select(Function(k) k.Quit))
+    End Sub
+
+    <Fact>
+    Public Sub KatalogUndKanalzuordnung()
+        Dim cfg As GerCFG = ModKunden.FGerCfg
+        Assert.True(cfg.LadenOk)
+        Assert.Equal(-1S, cfg.GerNameToIndex("XYZ"))
+        Dim iVc2 As Short = cfg.GerNameToIndex("VC2")
+        Dim iSu2 As Short = cfg.GerNameToIndex("su2 ")
+        Assert.Equal(1S, cfg.EGer(iVc2).TypNr)
+        ' Typ 1: Listenkanal 4 belegt Gerätekanal 4 und 5, Listenkanal 5 die Kanäle 6 und 7
+        Assert.Equal({0S, 1S, 2S, 3S, 4S, 6S}, Enumerable.Range(0, 6).Select(Function(k) ModKunden.KanNrToAbr(iVc2, CShort(k))))
+        Assert.Equal({0S, 1S, 2S, 3S, 4S, 5S}, Enumerable.Range(0, 6).Select(Function(k) ModKunden.KanNrToAbr(iSu2, CShort(k))))
+    End Sub
+
+    <Fact>
+    Public Sub FehlenderKatalogGibtLadenOkFalse()
+        Dim sKatalog As String = Path.Combine(Path.GetDirectoryName(GetType(GerCFG).Assembly.Location), "MOTE_GER.CSV")
+        File.Move(sKatalog, sKatalog & ".weg")
+        Try
+            Assert.False(Gui.LaufMit(Function() New GerCFG().LadenOk))
+        Finally
+            File.Move(sKatalog & ".weg", sKatalog)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KunEditOkVerweigertLeereTelefonnummer()
+        ModKunden.KunIni(Ordner())
+        Gui.Meldungen.Clear()
+        Dim ergebnis As DialogResult = Gui.LaufMit(Function()
+                                                        ModKunden.bKunNeu = True
+                                                        ModKunden.bKunTemp = False
+                                                        Dim f As New FrmKunEdit()
+                                                        f.Show()
+                                                        f.Activate()
+                                                        Application.DoEvents()
+                                                        f.EdKenn.Text = "S09"
+                                                        f.EdGer.SelectedIndex = 1
+                                                        f.BefEdOK.PerformClick()
+                                                        Return f.DialogResult
+                                                    End Function)
+        Assert.Contains("Telefonnummer fehlt", Gui.Meldungen)
+        Assert.NotEqual(DialogResult.OK, ergebnis)
+        Assert.Empty(ModKunden.KunTab)
+    End Sub
+End Class
