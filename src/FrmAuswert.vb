@@ -39,7 +39,7 @@ Partial Public Class FrmAuswert
 
         ' Dateiname intern speichern
         Auftrag.Initialize()
-        Auftrag.Quelle = Einst.VDaten + "\" + ClickItem.Text
+        Auftrag.Quelle = Path.Combine(Einst.VDaten, ClickItem.Text)
         Auftrag.LenQuelle = Len(Trim(Auftrag.Quelle.ToString))
 
         ' Dateityp, Gerätetyp ... ermitteln
@@ -130,7 +130,7 @@ Partial Public Class FrmAuswert
 
         ' Dateiname intern speichern
         Auftrag.Initialize()
-        Auftrag.Quelle = Einst.VDaten + "\" + ClickItem.Text
+        Auftrag.Quelle = Path.Combine(Einst.VDaten, ClickItem.Text)
         Auftrag.LenQuelle = Len(Trim(Auftrag.Quelle.ToString))
 
         ' Dateityp, Gerätetyp ... ermitteln
@@ -428,7 +428,7 @@ Partial Public Class FrmAuswert
         ' Dateiname intern speichern
         Auftrag.Initialize()
         ' ClickItem must be set before this is called; every caller sets it first.
-        Auftrag.Quelle = Einst.VDaten + "\" + ClickItem.Text
+        Auftrag.Quelle = Path.Combine(Einst.VDaten, ClickItem.Text)
         Auftrag.LenQuelle = Len(Trim(Auftrag.Quelle.ToString))
 
         TInfo.Text = IndexToText(Me)
