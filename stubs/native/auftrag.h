@@ -224,16 +224,24 @@ static void index_add(Auftrag *a, int asw)
     telegramm_frei(&t);
 }
 
+/* Reads the telegram at Quelle and opens Ziel for writing; NULL (and Fehler set) on failure. */
+static FILE *quelle_ziel(Auftrag *a, Zeilen *t)
+{
+    char quelle[1024], ziel[1024];
+    pfad(a, "Quelle", "LenQuelle", quelle, sizeof quelle);
+    pfad(a, "Ziel", "LenZiel", ziel, sizeof ziel);
+    if (!telegramm_lesen(quelle, t)) { fehler(a, "Quelle nicht lesbar"); return NULL; }
+    FILE *f = fopen(ziel, "w");
+    if (!f) { telegramm_frei(t); fehler(a, "Ziel nicht beschreibbar"); }
+    return f;
+}
+
 /* Excel export: each data line as Kennung;Datum;Werte... at Ziel. */
 static void export_excel(Auftrag *a, int unbenutzt)
 {
-    char quelle[1024], ziel[1024];
     Zeilen t;
-    pfad(a, "Quelle", "LenQuelle", quelle, sizeof quelle);
-    pfad(a, "Ziel", "LenZiel", ziel, sizeof ziel);
-    if (!telegramm_lesen(quelle, &t)) { fehler(a, "Quelle nicht lesbar"); return; }
-    FILE *f = fopen(ziel, "w");
-    if (!f) { telegramm_frei(&t); fehler(a, "Ziel nicht beschreibbar"); return; }
+    FILE *f = quelle_ziel(a, &t);
+    if (!f) return;
     for (int i = 0; i < t.n; i++) {
         if (!datenzeile(t.z[i])) continue;
         for (char *p = t.z[i]; *p; p++) {
@@ -249,13 +257,10 @@ static void export_excel(Auftrag *a, int unbenutzt)
 /* Text report at Ziel: Monat (monat = 1) sums the records of each month, Last lists them. */
 static void bericht(Auftrag *a, int monat)
 {
-    char quelle[1024], ziel[1024], wert[1024];
+    char wert[1024];
     Zeilen t;
-    pfad(a, "Quelle", "LenQuelle", quelle, sizeof quelle);
-    pfad(a, "Ziel", "LenZiel", ziel, sizeof ziel);
-    if (!telegramm_lesen(quelle, &t)) { fehler(a, "Quelle nicht lesbar"); return; }
-    FILE *f = fopen(ziel, "w");
-    if (!f) { telegramm_frei(&t); fehler(a, "Ziel nicht beschreibbar"); return; }
+    FILE *f = quelle_ziel(a, &t);
+    if (!f) return;
     fprintf(f, "%s\r\n\r\n", hole(a, "Versorger"));
     fprintf(f, "%s  Gerät %s", monat ? "Monatsauswertung" : "Lastprofilauswertung", hole(a, "GerName"));
     if (item(&t, "C.1.0(", wert, sizeof wert)) fprintf(f, "  Nr. %s", wert);
