@@ -121,9 +121,9 @@ Err_:
 		' A minimized height is not saved.
 		If Me.WindowState = FormWindowState.Minimized Then Exit Sub
 		
+		' The full record is loaded first so the other settings are written back unchanged.
+		EinstRec = SettingsLaden
 		With EinstRec
-			' The full record is loaded first so the other settings are written back unchanged.
-			EinstRec = SettingsLaden
 		
             .AnzeigeHeight = Me.Height
             WinSettingsSichern(EinstRec)

@@ -245,6 +245,7 @@ Module ModEther
                 '
                 If Not con OrElse RxError > 0 Then
                     frm.SetRxText("Not Connected")
+                    If Not con Then RxError = RxError Or 4096
                     RxErrorLogText()
                 Else
                     frm.SetRxText("Connected " + frm.FTCPClient.RemoteHostName())

@@ -4,7 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs test code on one UI thread. Message boxes that open meanwhile are answered from a queue
-''' (OK when it is empty) and their texts kept; other forms that open are handed to BeiFormular.
+''' (OK when it is empty) and their texts kept; other open forms are handed to BeiFormular at
+''' every tick.
 ''' </summary>
 Friend Module Gui
     Private ReadOnly _auftraege As New BlockingCollection(Of Action)
@@ -27,9 +28,8 @@ Friend Module Gui
         Dim fehler As Exception = Nothing
         Using fertig As New ManualResetEventSlim()
             _auftraege.Add(Sub()
-                               Dim gesehen As New HashSet(Of Form)
                                Using t As New System.Windows.Forms.Timer With {.Interval = 100}
-                                   AddHandler t.Tick, Sub() Pruefen(gesehen)
+                                   AddHandler t.Tick, Sub() Pruefen()
                                    t.Start()
                                    Try
                                        aktion()
@@ -56,12 +56,12 @@ Friend Module Gui
         Return r
     End Function
 
-    Private Sub Pruefen(ByVal gesehen As HashSet(Of Form))
+    Private Sub Pruefen()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
                 Meldungen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(Antworten.Count > 0, Antworten.Dequeue(), DialogResult.OK)
-            ElseIf gesehen.Add(f) AndAlso BeiFormular IsNot Nothing Then
+            ElseIf BeiFormular IsNot Nothing Then
                 BeiFormular(f)
             End If
         Next

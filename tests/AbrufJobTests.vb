@@ -1,0 +1,141 @@
+''' <summary>
+''' Die übrigen Abruf-Aufgaben, wie das Programm sie startet.
+''' </summary>
+Public Class AbrufJobTests
+    Private Shared Function Protokoll() As String
+        Return File.ReadAllText(Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT"), Text.Encoding.Default)
+    End Function
+
+    ''' <summary>
+    ''' Schließt FrmAbruf, sobald der Abruf fertig ist (Schließen wieder frei).
+    ''' </summary>
+    Private Shared Sub AbrufSchliessen(ByVal f As Form)
+        Dim a As FrmAbruf = TryCast(f, FrmAbruf)
+        If a IsNot Nothing AndAlso ModAbruf.FAbruf.IstGeladen AndAlso a.BefSchließen.Enabled Then a.Close()
+    End Sub
+
+    Private Shared Function TcpStation(ByVal geraet As Global.Geraet.Station) As KundenTyp
+        Dim k As New KundenTyp With {.Kenn = "S07", .TelNr = "127.0.0.1:" & geraet.Port, .Ger = "VC2", .Mark = True}
+        k.Kan(1) = True
+        ModKunden.KunTab.Add(k)
+        ModKunden.KunCsvSpeichern()
+        Return k
+    End Function
+
+    <Fact>
+    Public Sub DirektAuslesenOhneSchnittstelleMeldetFehler()
+        AuswertTests.Ordner()
+        IniFileUtils.WriteConfigString(IniFileUtils.GetIniFileName(""), "Schnittstellen", "COM1", "/dev/MoTeKeinPort")
+        Einst.DPort = 1
+        ModAbruf.FAbruf = ModAbruf.AbrufIni()
+        Gui.Meldungen.Clear()
+        Gui.Lauf(Sub()
+                     Dim f As New FrmDirekt()
+                     f.Show()
+                     f.BefEinlesen.PerformClick()
+                 End Sub)
+        Assert.Contains("Fehler beim Öffnen der seriellen Schnittstelle 'COM 1'", Gui.Meldungen)
+        Assert.Contains("Schnittstelle kann nicht geöffnet werden", Protokoll())
+    End Sub
+
+    <Fact>
+    Public Sub EinmaligerAbrufSofortRuftMarkierteStationenAb()
+        Dim s As String = AbrufTests.Vorbereiten()
+        Dim geraet As New Global.Geraet.Station(0, "VC2", "")
+        geraet.Starten()
+        TcpStation(geraet)
+        ModKunden.KunIni(s)
+        Dim trace As frmCommLog = Nothing
+        Try
+            Gui.Lauf(Sub()
+                         ' wie Hilfe > Kommunikation
+                         trace = New frmCommLog
+                         trace.CanHide(False)
+                         ModAbruf.FAbruf.FCBTrace = AddressOf trace.WriteTraceLog
+                         trace.ShowThis(Nothing, s)
+                         Gui.BeiFormular = AddressOf AbrufSchliessen
+                         Dim f As New FrmModem()
+                         f.Show()
+                         f.OptSofort.Checked = True
+                         f.BefAbrufen.PerformClick()
+                     End Sub)
+        Finally
+            geraet.Beenden()
+        End Try
+        Assert.Contains("Einmaliger Abrufauftrag gestartet", Protokoll())
+        Assert.Contains("S07 IP-Connect K01ok  " & vbCrLf & "Abrufauftrag abgearbeitet", Protokoll())
+        Assert.EndsWith("Alle Messtellen wurden fehlerfrei abgerufen !" & vbCrLf & New String("*"c, 65) & vbCrLf, Protokoll())
+        Dim sTrace As String = File.ReadAllText(Path.Combine(s, "Kommunikation.log"))
+        Assert.Contains(" -> /?P000000K1", sTrace)
+        Assert.Contains(" <- /ABC5VC2 V1.0<0D><0A>", sTrace)
+        ModAbruf.FAbruf.FCBTrace = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub BereitschaftFuehrtLeitrechnerAuftragAus()
+        Dim s As String = AbrufTests.Vorbereiten()
+        Dim geraet As New Global.Geraet.Station(0, "VC2", "")
+        geraet.Starten()
+        TcpStation(geraet)
+        ModKunden.KunIni(s)
+        ModPeriode.PeriodeIni()
+        File.WriteAllText(Path.Combine(s, "ABRUF.TLR"), "A;" & Today.AddDays(-1).ToString("yyyy-MM-dd") & ";" & Today.ToString("yyyy-MM-dd") & ";S;" & Today.ToString("yyyy-MM-dd") & ";00:00:00")
+        Try
+            Gui.Lauf(Sub()
+                         ' wie DFÜ > Abruf Bereitschaft
+                         ModAbruf.FAbruf = ModAbruf.AbrufIni()
+                         With ModAbruf.FAbruf
+                             .Modem = True
+                             .Einzel = False
+                             .OptZeit = True
+                         End With
+                         Gui.BeiFormular = AddressOf AbrufSchliessen
+                         Call New FrmAbruf().ShowDialog()
+                     End Sub)
+        Finally
+            geraet.Beenden()
+        End Try
+        Assert.Contains("LR-gesteuerter Abrufauftrag gestartet", Protokoll())
+        Assert.EndsWith("Alle Messtellen wurden fehlerfrei abgerufen !" & vbCrLf & New String("*"c, 65) & vbCrLf, Protokoll())
+        Assert.StartsWith("1;", File.ReadAllText(Path.Combine(s, "STATUS.TLR")).Replace("/", "1"))
+        Assert.Contains(Einst.VExport, File.ReadAllText(Path.Combine(s, "NEUDATA.TLR")))
+    End Sub
+
+    <Fact>
+    Public Sub PeriodischeAbrufeWerdenGespeichert()
+        Gui.Lauf(Sub()
+                     ModPeriode.PeriodeIni()
+                     Dim f As New FrmPeriode()
+                     f.Show()
+                     f._PTag_0.Text = "5"
+                     f._PStd_0.Text = "6"
+                     f._PMin_0.Text = ""
+                     f._OptAlle_0.Checked = True
+                     f.BefSpeichern.PerformClick()
+                 End Sub)
+        ModPeriode.PeriodeIni()
+        ModPeriode.PeriodeLaden()
+        Assert.Equal(5S, ModPeriode.Periode(0).Tag)
+        Assert.Equal(6S, ModPeriode.Periode(0).Std)
+        Assert.Equal(0S, ModPeriode.Periode(0).Min)
+        Assert.False(ModPeriode.Periode(0).OptMark)
+        Assert.Equal(-1S, ModPeriode.Periode(1).Tag)
+    End Sub
+
+    <Fact>
+    Public Sub ProtokollAnzeigenUndLoeschen()
+        Dim sDatei As String = Path.Combine(AuswertTests.Ordner(), "PROT.TXT")
+        File.WriteAllText(sDatei, "Zeile 1" & vbCrLf & Chr(12) & "Zeile 2" & vbCrLf)
+        Gui.Lauf(Sub()
+                     ModAnzeige.Anzeige.DateiName = sDatei
+                     ModAnzeige.Anzeige.EndPos = True
+                     Dim f As New FrmAnzeige()
+                     f.Show()
+                     Assert.Equal({"Zeile 1", New String("."c, 65), "Zeile 2"}, f.AList.Items.Cast(Of String))
+                     Assert.Equal(2, f.AList.SelectedIndex)
+                     f.BefLöschen.PerformClick()
+                 End Sub)
+        Assert.False(File.Exists(sDatei))
+        Assert.True(File.Exists(Path.ChangeExtension(sDatei, "BAK")))
+    End Sub
+End Class
