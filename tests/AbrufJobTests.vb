@@ -2,8 +2,22 @@
 ''' Die übrigen Abruf-Aufgaben, wie das Programm sie startet.
 ''' </summary>
 Public Class AbrufJobTests
+    ''' <summary>
+    ''' MOTE_ABR.TXT, gelesen wie FrmAnzeige es liest.
+    ''' </summary>
+    Friend Shared Function ProtokollZeilen() As List(Of String)
+        Dim zeilen As New List(Of String)
+        Dim n As Integer = FreeFile()
+        FileOpen(n, Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT"), OpenMode.Input)
+        Do While Not EOF(n)
+            zeilen.Add(LineInput(n))
+        Loop
+        FileClose(n)
+        Return zeilen
+    End Function
+
     Private Shared Function Protokoll() As String
-        Return File.ReadAllText(Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT"), Text.Encoding.Default)
+        Return String.Join(vbCrLf, ProtokollZeilen()) & vbCrLf
     End Function
 
     ''' <summary>
@@ -45,14 +59,11 @@ Public Class AbrufJobTests
         geraet.Starten()
         TcpStation(geraet)
         ModKunden.KunIni(s)
-        Dim trace As frmCommLog = Nothing
         Try
             Gui.Lauf(Sub()
-                         ' wie Hilfe > Kommunikation
-                         trace = New frmCommLog
-                         trace.CanHide(False)
-                         ModAbruf.FAbruf.FCBTrace = AddressOf trace.WriteTraceLog
-                         trace.ShowThis(Nothing, s)
+                         ' Hilfe > Kommunikation
+                         Dim m As New FrmMoTe()
+                         GetType(FrmMoTe).GetMethod("mnuCommLog_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {m, EventArgs.Empty})
                          Gui.BeiFormular = AddressOf AbrufSchliessen
                          Dim f As New FrmModem()
                          f.Show()
@@ -65,7 +76,7 @@ Public Class AbrufJobTests
         Assert.Contains("Einmaliger Abrufauftrag gestartet", Protokoll())
         Assert.Contains("S07 IP-Connect K01ok  " & vbCrLf & "Abrufauftrag abgearbeitet", Protokoll())
         Assert.EndsWith("Alle Messtellen wurden fehlerfrei abgerufen !" & vbCrLf & New String("*"c, 65) & vbCrLf, Protokoll())
-        Dim sTrace As String = File.ReadAllText(Path.Combine(s, "Kommunikation.log"))
+        Dim sTrace As String = File.ReadAllText(Path.Combine(IniFileUtils.GetConfigFilePath(), "Kommunikation.log"))
         Assert.Contains(" -> /?P000000K1", sTrace)
         Assert.Contains(" <- /ABC5VC2 V1.0<0D><0A>", sTrace)
         ModAbruf.FAbruf.FCBTrace = Nothing
@@ -82,15 +93,10 @@ Public Class AbrufJobTests
         File.WriteAllText(Path.Combine(s, "ABRUF.TLR"), "A;" & Today.AddDays(-1).ToString("yyyy-MM-dd") & ";" & Today.ToString("yyyy-MM-dd") & ";S;" & Today.ToString("yyyy-MM-dd") & ";00:00:00")
         Try
             Gui.Lauf(Sub()
-                         ' wie DFÜ > Abruf Bereitschaft
                          ModAbruf.FAbruf = ModAbruf.AbrufIni()
-                         With ModAbruf.FAbruf
-                             .Modem = True
-                             .Einzel = False
-                             .OptZeit = True
-                         End With
                          Gui.BeiFormular = AddressOf AbrufSchliessen
-                         Call New FrmAbruf().ShowDialog()
+                         Dim f As New FrmMoTe()
+                         f.mmuModemBereit_Click(f, EventArgs.Empty)
                      End Sub)
         Finally
             geraet.Beenden()

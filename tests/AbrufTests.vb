@@ -35,8 +35,8 @@ Public Class AbrufTests
     End Function
 
     Private Shared Function Protokoll() As String
-        Dim s() As String = File.ReadAllLines(Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT"), Text.Encoding.Default)
-        Return s(s.Length - 3)
+        Dim s As List(Of String) = AbrufJobTests.ProtokollZeilen()
+        Return s(s.Count - 3)
     End Function
 
     ''' <summary>

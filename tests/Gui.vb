@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs test code on one UI thread. Message boxes that open meanwhile are answered from a queue
-''' (OK when it is empty) and their texts kept; other open forms are handed to BeiFormular at
+''' (Yes or OK when it is empty) and their texts kept; other open forms are handed to BeiFormular at
 ''' every tick.
 ''' </summary>
 Friend Module Gui
@@ -56,11 +56,17 @@ Friend Module Gui
         Return r
     End Function
 
+    Private Function Feld(ByVal f As Form, ByVal sName As String) As Object
+        Return f.GetType().GetField(sName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+    End Function
+
     Private Sub Pruefen()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Meldungen.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                f.DialogResult = If(Antworten.Count > 0, Antworten.Dequeue(), DialogResult.OK)
+                Meldungen.Add(CStr(Feld(f, "msgbox_text")))
+                Dim knoepfe As MessageBoxButtons = CType(Feld(f, "msgbox_buttons"), MessageBoxButtons)
+                Dim ja As Boolean = knoepfe = MessageBoxButtons.YesNo OrElse knoepfe = MessageBoxButtons.YesNoCancel
+                f.DialogResult = If(Antworten.Count > 0, Antworten.Dequeue(), If(ja, DialogResult.Yes, DialogResult.OK))
             ElseIf BeiFormular IsNot Nothing Then
                 BeiFormular(f)
             End If

@@ -39,6 +39,37 @@ Public Class KundenTests
     End Sub
 
     <Fact>
+    Public Sub KundenlisteAuswaehlenLaedtUndZeigt()
+        Dim sPfad As String = Ordner()
+        Dim sListe As String = Path.Combine(sPfad, "NORD.CSV")
+        File.Move(Path.Combine(sPfad, "KUNDEN.CSV"), sListe)
+        ModEinst.Liz.Anzahl = 10
+        Einst.VKunden = sPfad
+        Dim sTitel As String = ""
+        Gui.Lauf(Sub()
+                     ModKunden.KunIni(sPfad)
+                     Gui.BeiFormular = Sub(d)
+                                           If TypeOf d Is FrmKunden Then sTitel = d.Text
+                                           Dim auswahl As Control() = MyHelper.FindAllControls(New List(Of Control), d).ToArray()
+                                           Dim name As ComboBox = auswahl.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                           Dim oeffnen As Button = auswahl.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
+                                           If name Is Nothing OrElse oeffnen Is Nothing OrElse name.Text = sListe Then Exit Sub
+                                           name.Text = sListe
+                                           oeffnen.PerformClick()
+                                       End Sub
+                     Dim f As New FrmMoTe()
+                     f.mnuKuLiWahl_Click(f, EventArgs.Empty)
+                     For i As Integer = 1 To 5
+                         Application.DoEvents()
+                         Threading.Thread.Sleep(100)
+                     Next
+                 End Sub)
+        Assert.Equal(sListe, ModKunden.KunUsedDateiName)
+        Assert.Equal(3, ModKunden.KunTab.Count)
+        Assert.Equal("Kundenliste   " & sListe, sTitel)
+    End Sub
+
+    <Fact>
     Public Sub KunTabSetQuitCallsMarkedOrAll()
         ModKunden.KunIni(Ordner())
         ModKunden.KunTab.Add(New KundenTyp With {.Mark = True, .MIni = 2})

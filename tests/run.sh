@@ -15,7 +15,7 @@ fi
 dotnet build tests/MoTe.Tests.vbproj -nologo -v quiet
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e
-MONO_IOMAP=all mono "$runner" tests/bin/Debug/net48/MoTe.Tests.dll -noshadow -parallel none | tee /tmp/mote-tests.log
+LANG=de_DE.UTF-8 MONO_IOMAP=all mono "$runner" tests/bin/Debug/net48/MoTe.Tests.dll -noshadow -parallel none | tee /tmp/mote-tests.log
 rc=${PIPESTATUS[0]}
 set -e
 awk '/Total: / { gsub(",", ""); for (i = 1; i <= NF; i++) { if ($i == "Total:") t = $(i+1); if ($i == "Errors:") e = $(i+1); if ($i == "Failed:") f = $(i+1) } }
