@@ -159,3 +159,20 @@ Public Class MoTeTests
                  End Sub)
     End Sub
 End Class
+
+Public Class InstallTests
+    <Fact>
+    Public Sub InstallutilLegtDatenordnerAnUndProtokolliert()
+        Dim sLog As String = Path.Combine(PathUtils.GetProgramDataDir(), "MoTeInstall.log")
+        File.Delete(sLog)
+        ' der Wirt des Installers: Monos installutil auf MoTe.exe (ein Pfad mit "/" vorn wäre eine Option)
+        Dim info As New ProcessStartInfo("mono", "/usr/lib/mono/4.5/installutil.exe MoTe.exe") With {
+            .WorkingDirectory = Path.GetDirectoryName(GetType(InstallHelper).Assembly.Location), .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p As Process = Process.Start(info)
+            p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+        End Using
+        Assert.True(Directory.Exists(PathUtils.GetProgramDataDir()))
+        Assert.Contains("Pfadzugriffe werden gesetzt: '" & PathUtils.GetProgramDataDir() & "'", File.ReadAllText(sLog))
+    End Sub
+End Class
