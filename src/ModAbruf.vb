@@ -2004,7 +2004,7 @@ Module ModAbruf
             Do
                 iNr = iNr - 1
                 dDatei = FileExistZp(mPath & "TELEGRAM." & iNr.ToString("000"))
-                If dDatei = Date.MinValue Then
+                If dDatei = Date.FromOADate(0) Then
                     iAlt = iNr
                 ElseIf dDatei < dAlt Then
                     iAlt = iNr

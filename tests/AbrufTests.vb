@@ -161,18 +161,36 @@ Public Class AbrufTests
         Assert.Equal("M", a.Intervall)
         Assert.Equal(New Date(a.ZeitEnd.AddMonths(-1).Year, a.ZeitEnd.AddMonths(-1).Month, 1), a.ZeitBeg)
         Assert.True(a.ZeitEnd > Now AndAlso a.ZeitEnd <= Now.AddMonths(1) AndAlso a.ZeitEnd.Day = 28)
+        ModPeriode.PeriodeIni()
         ModPeriode.Periode(1).Std = 6
         ModPeriode.Periode(1).Min = 0
         a = ModPeriode.PeriodeNext()
         Assert.Equal("T", a.Intervall)
         Assert.Equal(a.ZeitEnd.AddDays(-2), a.ZeitBeg)
         Assert.True(a.ZeitEnd > Now AndAlso a.ZeitEnd <= Now.AddDays(1))
+        ' der früheste Eintrag gewinnt: stündlich vor täglich in zwei Stunden
+        ModPeriode.Periode(1).Std = CShort((Now.Hour + 2) Mod 24)
         ModPeriode.Periode(2).Min = 30
         a = ModPeriode.PeriodeNext()
         Assert.Equal("H", a.Intervall)
         Assert.Equal(a.ZeitEnd.AddDays(-1), a.ZeitBeg)
         Assert.True(a.ZeitEnd > Now AndAlso a.ZeitEnd <= Now.AddHours(1) AndAlso a.ZeitEnd.Minute = 30)
         Assert.Equal(a.ZeitEnd, a.AbrZeit)
+    End Sub
+
+    <Fact>
+    Public Sub TelegrammNummernImAllgemeinenFormat()
+        Vorbereiten()
+        Einst.Namensgebung = 0
+        Dim sOrdner As String = Einst.VDaten & Path.DirectorySeparatorChar
+        Assert.Equal("TELEGRAM.000", ModAbruf.GetNextMOPName(sOrdner))
+        File.WriteAllText(sOrdner & "TELEGRAM.007", "")
+        File.WriteAllText(sOrdner & "TELEGRAM.041", "")
+        Assert.Equal("TELEGRAM.042", ModAbruf.GetNextMOPName(sOrdner))
+        ' rollierend: nach TELEGRAM.999 die fehlende oder älteste Nummer
+        Einst.bAllgRoll = True
+        File.WriteAllText(sOrdner & "TELEGRAM.999", "")
+        Assert.Equal("TELEGRAM.000", ModAbruf.GetNextMOPName(sOrdner))
     End Sub
 
     <Fact>

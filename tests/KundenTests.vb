@@ -70,6 +70,27 @@ Public Class KundenTests
     End Sub
 
     <Fact>
+    Public Sub SortierungBleibtErhalten()
+        Dim sPfad As String = Ordner()
+        Dim namen As New List(Of String)
+        Dim liste As Func(Of Form, ListView) = Function(f) CType(f.Controls.Find("lvKuList", True)(0), ListView)
+        Gui.Lauf(Sub()
+                     ModKunden.KunIni(sPfad)
+                     Dim f As New FrmKunden(sPfad, "", 10)
+                     f.Show()
+                     ' zweimal auf "Kundenname": absteigend
+                     For i As Integer = 1 To 2
+                         GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(liste(f), {New ColumnClickEventArgs(2)})
+                     Next
+                     f.Close()
+                     f = New FrmKunden(sPfad, "", 10)
+                     f.Show()
+                     namen.AddRange(liste(f).Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+                 End Sub)
+        Assert.Equal({"Westwerk", "Südwerk", "Nordwerk"}, namen)
+    End Sub
+
+    <Fact>
     Public Sub KunTabSetQuitCallsMarkedOrAll()
         ModKunden.KunIni(Ordner())
         ModKunden.KunTab.Add(New KundenTyp With {.Mark = True, .MIni = 2})
