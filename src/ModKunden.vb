@@ -124,49 +124,48 @@ Module ModKunden
     ''' 5 (0/1);markiert (0/1). Loading stops at the licence count.
     ''' </summary>
     Public Sub KunCsvLaden(ByVal sDatei As String, ByVal iLizAnzahl As Short)
-        KunIni(_sKunPfad)
-        Dim iDatei As Short = CShort(FreeFile())
-        Try
-            FileOpen(iDatei, sDatei, OpenMode.Input)
-            Do While Not EOF(iDatei) And KunTab.Count < iLizAnzahl
-                Dim f() As String = LineInput(iDatei).Split(";"c)
-                If f.Length < 14 Then Continue Do
-                Dim k As New KundenTyp With {.Kenn = f(0), .Name = f(1), .TelNr = f(2), .Pass = f(3), .Ger = f(4),
-                                             .MIni = CShort(f(5)), .Sr = CShort(f(6)), .Mark = f(13) = "1"}
-                For i As Integer = 0 To 5
-                    k.Kan(i) = f(7 + i) = "1"
-                Next
-                KunTab.Add(k)
-            Loop
-            KunUsedDateiName = sDatei
-            KunTabIstGeladen = True
-        Catch ex As Exception
-            MyLogging.WriteExceptionLog(ex)
-            KunTab.Clear()
-            MsgBox(tFbLD & vbLf & sDatei, MsgBoxStyle.Critical, "Kundenliste laden")
-        Finally
-            FileClose(iDatei)
-        End Try
+        TabelleLaden(sDatei, Sub(iDatei)
+                                 FileOpen(iDatei, sDatei, OpenMode.Input)
+                                 Do While Not EOF(iDatei) And KunTab.Count < iLizAnzahl
+                                     Dim f() As String = LineInput(iDatei).Split(";"c)
+                                     If f.Length < 14 Then Continue Do
+                                     Dim k As New KundenTyp With {.Kenn = f(0), .Name = f(1), .TelNr = f(2), .Pass = f(3), .Ger = f(4),
+                                                                  .MIni = CShort(f(5)), .Sr = CShort(f(6)), .Mark = f(13) = "1"}
+                                     For i As Integer = 0 To 5
+                                         k.Kan(i) = f(7 + i) = "1"
+                                     Next
+                                     KunTab.Add(k)
+                                 Loop
+                             End Sub)
     End Sub
 
     ''' <summary>
     ''' Loads an old binary table (.TTT): KunSatzTyp records, up to the licence count.
     ''' </summary>
     Public Sub KunTabLaden(ByVal sDatei As String, ByVal iLizAnzahl As Short)
+        TabelleLaden(sDatei, Sub(iDatei)
+                                 Dim Satz As New KunSatzTyp
+                                 Satz.Initialize()
+                                 FileOpen(iDatei, sDatei, OpenMode.Random, OpenAccess.Read, OpenShare.Default, Len(Satz))
+                                 Dim iAnzahl As Long = LOF(iDatei) \ Len(Satz)
+                                 For i As Long = 1 To Math.Min(iAnzahl, iLizAnzahl)
+                                     FileGet(iDatei, Satz, i)
+                                     Dim k As New KundenTyp With {.Kenn = RTrim(Satz.Kenn), .Name = RTrim(Satz.Name), .TelNr = RTrim(Satz.TelNr),
+                                                                  .Pass = RTrim(Satz.Pass), .Ger = RTrim(Satz.Ger), .MIni = Satz.MIni, .Sr = Satz.Sr, .Mark = Satz.Mark}
+                                     Array.Copy(Satz.Kan, k.Kan, 6)
+                                     KunTab.Add(k)
+                                 Next
+                             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A new table from sDatei, read by lesen into KunTab; a failure leaves it empty and unloaded.
+    ''' </summary>
+    Private Sub TabelleLaden(ByVal sDatei As String, ByVal lesen As Action(Of Short))
         KunIni(_sKunPfad)
         Dim iDatei As Short = CShort(FreeFile())
-        Dim Satz As New KunSatzTyp
-        Satz.Initialize()
         Try
-            FileOpen(iDatei, sDatei, OpenMode.Random, OpenAccess.Read, OpenShare.Default, Len(Satz))
-            Dim iAnzahl As Long = LOF(iDatei) \ Len(Satz)
-            For i As Long = 1 To Math.Min(iAnzahl, iLizAnzahl)
-                FileGet(iDatei, Satz, i)
-                Dim k As New KundenTyp With {.Kenn = RTrim(Satz.Kenn), .Name = RTrim(Satz.Name), .TelNr = RTrim(Satz.TelNr),
-                                             .Pass = RTrim(Satz.Pass), .Ger = RTrim(Satz.Ger), .MIni = Satz.MIni, .Sr = Satz.Sr, .Mark = Satz.Mark}
-                Array.Copy(Satz.Kan, k.Kan, 6)
-                KunTab.Add(k)
-            Next
+            lesen(iDatei)
             KunUsedDateiName = sDatei
             KunTabIstGeladen = True
         Catch ex As Exception
