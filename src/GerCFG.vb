@@ -61,7 +61,7 @@ Public Class GerCFG
                                  .WeckNullen = CShort(f(4)), .WeckPause = Single.Parse(f(5), Globalization.CultureInfo.InvariantCulture)})
                         Dim kan(K_KanMax) As KanTyp
                         For k As Integer = 0 To K_KanMax
-                            kan(k) = New KanTyp With {.Name = "", .KurzBez = "", .Anfrage = "", .DatenNr = ""}
+                            kan(k) = LeererKanal()
                         Next
                         _kan.Add(kan)
                     Case "KAN"
@@ -91,11 +91,15 @@ Public Class GerCFG
     Public ReadOnly Property EKan(ByVal iGer As Integer, ByVal iKan As Integer) As KanTyp
         Get
             If iGer < 0 OrElse iGer >= _kan.Count OrElse iKan < 0 OrElse iKan > K_KanMax Then
-                Return New KanTyp With {.Name = "", .KurzBez = "", .Anfrage = "", .DatenNr = ""}
+                Return LeererKanal()
             End If
             Return _kan(iGer)(iKan)
         End Get
     End Property
+
+    Private Shared Function LeererKanal() As KanTyp
+        Return New KanTyp With {.Name = "", .KurzBez = "", .Anfrage = "", .DatenNr = ""}
+    End Function
 
     Public Function GerIndexToName(ByVal iGer As Short) As String
         Return EGer(iGer).Name

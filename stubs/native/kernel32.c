@@ -182,32 +182,23 @@ void Sleep(unsigned int ms)
     usleep((useconds_t)ms * 1000);
 }
 
-static void fill(SYSTEMTIME *st, struct tm *t, long usec)
-{
-    st->wYear = (short)(t->tm_year + 1900);
-    st->wMonth = (short)(t->tm_mon + 1);
-    st->wDayOfWeek = (short)t->tm_wday;
-    st->wDay = (short)t->tm_mday;
-    st->wHour = (short)t->tm_hour;
-    st->wMinute = (short)t->tm_min;
-    st->wSecond = (short)t->tm_sec;
-    st->wMilliseconds = (short)(usec / 1000);
-}
-
-void GetLocalTime(SYSTEMTIME *st)
+/* The clock now, broken down by conv (localtime_r or gmtime_r). */
+static void fill(SYSTEMTIME *st, struct tm *(*conv)(const time_t *, struct tm *))
 {
     struct timeval tv;
     struct tm t;
     gettimeofday(&tv, NULL);
-    localtime_r(&tv.tv_sec, &t);
-    fill(st, &t, tv.tv_usec);
+    conv(&tv.tv_sec, &t);
+    st->wYear = (short)(t.tm_year + 1900);
+    st->wMonth = (short)(t.tm_mon + 1);
+    st->wDayOfWeek = (short)t.tm_wday;
+    st->wDay = (short)t.tm_mday;
+    st->wHour = (short)t.tm_hour;
+    st->wMinute = (short)t.tm_min;
+    st->wSecond = (short)t.tm_sec;
+    st->wMilliseconds = (short)(tv.tv_usec / 1000);
 }
 
-void GetSystemTime(SYSTEMTIME *st)
-{
-    struct timeval tv;
-    struct tm t;
-    gettimeofday(&tv, NULL);
-    gmtime_r(&tv.tv_sec, &t);
-    fill(st, &t, tv.tv_usec);
-}
+void GetLocalTime(SYSTEMTIME *st) { fill(st, localtime_r); }
+
+void GetSystemTime(SYSTEMTIME *st) { fill(st, gmtime_r); }
