@@ -509,7 +509,7 @@ Partial Public Class FrmAuswert
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
         If Directory.Exists(FDataPath) Then
             ' Starting a folder path opens it in the shell's file browser.
-            System.Diagnostics.Process.Start(FDataPath)
+            MyHelper.OpenWithDesktop(FDataPath)
         End If
     End Sub
 End Class

@@ -93,6 +93,8 @@ Friend Class FrmEinzel
 	Private Sub BefEditieren_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BefEditieren.Click
 
 		Call _pMoteKuLi.GetSelectedItem(True)
+        ' The edit works on a copy, so the table entry stays as it was.
+        If Kunde IsNot Nothing Then Kunde = Kunde.Copy()
 
         bKunNeu = False
         bKunTemp = True

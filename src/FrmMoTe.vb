@@ -304,7 +304,7 @@ Friend Class FrmMoTe
     ''' </summary>
     Private Sub KuLiWahlOpen()
 
-        ' When the dialog fails, Err.Number stays non-zero and nothing is loaded or shown.
+        ' Only OK in the dialog loads and shows a list; a cancel or a failed dialog does nothing.
         On Error Resume Next
 
         comDialogOpen.Title = "Kundenliste auswählen und laden"
@@ -314,8 +314,8 @@ Friend Class FrmMoTe
         comDialogOpen.DefaultExt = "CSV"
         comDialogOpen.ShowReadOnly = False
         comDialogOpen.CheckPathExists = True
-        comDialogOpen.ShowDialog()
-        If Err.Number = 0 Then
+        Dim Antwort As DialogResult = comDialogOpen.ShowDialog()
+        If Err.Number = 0 And Antwort = DialogResult.OK Then
             Dim datei As String = comDialogOpen.FileName
             ' A name of five or more characters is needed before Right(…, 4) can count as an
             ' extension, for example "a.CSV". An empty name clears KunUsedDateiName.
@@ -365,7 +365,7 @@ Friend Class FrmMoTe
         Dim fn As String = GetHelpFile()
 
         If File.Exists(fn) Then
-            Process.Start(fn)
+            MyHelper.OpenWithDesktop(fn)
         End If
     End Sub
 

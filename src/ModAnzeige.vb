@@ -106,15 +106,17 @@ Module ModAnzeige
                           ByVal e As PrintPageEventArgs)
         If _streamToPrint Is Nothing Then Return
         Dim p As PrintDocument = CType(sender, PrintDocument)
+        ' In points, as Mono draws the Display unit; MarginBounds are 1/100 inch (times 0.72).
+        e.Graphics.PageUnit = GraphicsUnit.Point
         Dim yPos As Single = 0
         Dim count As Integer = 0
         Dim xPos As Single = CSng(Einst.SLinks * 25.4)
-        xPos = e.MarginBounds.Left
+        xPos = e.MarginBounds.Left * 0.72F
         Dim topMargin As Single = CSng(Einst.SOben * 25.4)
-        topMargin = e.MarginBounds.Top
+        topMargin = e.MarginBounds.Top * 0.72F
         ' This can be fractional. The loop runs while count is below it, so 10.5 prints up to 11
         ' lines.
-        Dim linesPerPage As Single = e.MarginBounds.Height / _printFont.GetHeight(e.Graphics)
+        Dim linesPerPage As Single = e.MarginBounds.Height * 0.72F / _printFont.GetHeight(e.Graphics)
         Dim line As String = Nothing
         ' Read each line of the file.
         While count < linesPerPage

@@ -246,4 +246,13 @@ Public Class KundenTyp
     Public Function ToText() As String
         Return Trim(Kenn) & "   " & Trim(Name) & "   " & Trim(TelNr) & "   " & RTrim(Ger)
     End Function
+
+    ''' <summary>
+    ''' A copy with its own channels, for an edit that leaves the table entry as it was.
+    ''' </summary>
+    Public Function Copy() As KundenTyp
+        Dim k As KundenTyp = CType(MemberwiseClone(), KundenTyp)
+        k.Kan = CType(Kan.Clone(), Boolean())
+        Return k
+    End Function
 End Class

@@ -428,7 +428,7 @@ Public Class MyHelper
             mailto += "subject=" & betreff & "&"
             ' %0d%0A is CR LF, the line break mail clients expect in a mailto body.
             mailto += "body=" & inhalt.Replace(Environment.NewLine, "%0d%0A")
-            Process.Start(mailto)
+            OpenWithDesktop(mailto)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -443,10 +443,21 @@ Public Class MyHelper
             Exit Sub
         End If
         Try
-            Process.Start(sLinkAdr)
+            OpenWithDesktop(sLinkAdr)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Hands a document, URL or folder to the desktop: xdg-open under Unix, the shell otherwise.
+    ''' </summary>
+    Public Shared Sub OpenWithDesktop(ByVal sTarget As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & sTarget & """")
+        Else
+            Process.Start(sTarget)
+        End If
     End Sub
 
 End Class

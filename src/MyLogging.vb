@@ -3,6 +3,7 @@
 ''' </summary>
 Public Module MyLogging
     Public Sub WriteLogfile(ByVal sFile As String, ByVal sText As String)
+        System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(sFile))
         System.IO.File.AppendAllText(sFile, Now.ToString("dd.MM.yyyy HH:mm:ss") & " " & sText & vbCrLf)
     End Sub
 

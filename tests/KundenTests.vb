@@ -46,14 +46,15 @@ Public Class KundenTests
         ModEinst.Liz.Anzahl = 10
         Einst.VKunden = sPfad
         Dim sTitel As String = ""
+        Dim bAbbrechen As Boolean = False
         Gui.Lauf(Sub()
                      ModKunden.KunIni(sPfad)
                      Gui.BeiFormular = Sub(d)
                                            If TypeOf d Is FrmKunden Then sTitel = d.Text
                                            Dim auswahl As Control() = MyHelper.FindAllControls(New List(Of Control), d).ToArray()
                                            Dim name As ComboBox = auswahl.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                           Dim oeffnen As Button = auswahl.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
-                                           If name Is Nothing OrElse oeffnen Is Nothing OrElse name.Text = sListe Then Exit Sub
+                                           Dim oeffnen As Button = auswahl.OfType(Of Button).FirstOrDefault(Function(b) b.Text = If(bAbbrechen, "Cancel", "Open"))
+                                           If name Is Nothing OrElse oeffnen Is Nothing OrElse (name.Text = sListe And Not bAbbrechen) Then Exit Sub
                                            name.Text = sListe
                                            oeffnen.PerformClick()
                                        End Sub
@@ -63,10 +64,49 @@ Public Class KundenTests
                          Application.DoEvents()
                          Threading.Thread.Sleep(100)
                      Next
+                     Assert.Equal(sListe, ModKunden.KunUsedDateiName)
+                     Assert.Equal(3, ModKunden.KunTab.Count)
+                     Assert.Equal("Kundenliste   " & sListe, sTitel)
+                     ' noch einmal auswählen, im Dialog Abbrechen: nichts wird geladen oder gezeigt
+                     Application.OpenForms.OfType(Of FrmKunden).Single().Close()
+                     sTitel = ""
+                     bAbbrechen = True
+                     f.mnuKuLiWahl_Click(f, EventArgs.Empty)
+                     Application.DoEvents()
                  End Sub)
-        Assert.Equal(sListe, ModKunden.KunUsedDateiName)
-        Assert.Equal(3, ModKunden.KunTab.Count)
-        Assert.Equal("Kundenliste   " & sListe, sTitel)
+        Assert.Equal("", ModKunden.KunUsedDateiName)
+        Assert.Equal(0, ModKunden.KunTab.Count)
+        Assert.Equal("", sTitel)
+    End Sub
+
+    <Fact>
+    Public Sub EinzelabrufEditierenLaesstDieTabelleUnveraendert()
+        Dim sPfad As String = Ordner()
+        Einst.VKunden = sPfad
+        ModEinst.Liz.Anzahl = 10
+        Dim station As KundenTyp = Nothing
+        Gui.Lauf(Sub()
+                     ModKunden.KunIni(sPfad)
+                     ModKunden.KunTabCsvLaden(10, sPfad)
+                     Gui.BeiFormular = Sub(d)
+                                           Dim e As FrmKunEdit = TryCast(d, FrmKunEdit)
+                                           If e Is Nothing OrElse Not e.Visible OrElse e.EdKenn.Text = "S09" Then Exit Sub
+                                           e.EdKenn.Text = "S09"
+                                           e._EdKan_0.Checked = True
+                                           e._EdKan_1.Checked = False
+                                           e.BeginInvoke(New Action(AddressOf e.BefEdOK.PerformClick))
+                                       End Sub
+                     Dim f As New FrmEinzel()
+                     f.Show()
+                     Application.DoEvents()
+                     f.lvKuList.Items(0).Selected = True
+                     station = CType(f.lvKuList.Items(0).Tag, KundenTyp)
+                     f.BefEditieren.PerformClick()
+                 End Sub)
+        ' Die Änderung gilt dem Abruf, der Eintrag der Tabelle bleibt, wie er war.
+        Assert.Equal({"S09", "True", "False"}, {ModKunden.Kunde.Kenn, ModKunden.Kunde.Kan(0).ToString(), ModKunden.Kunde.Kan(1).ToString()})
+        Assert.NotEqual("S09", station.Kenn)
+        Assert.True(station.Kan(1))
     End Sub
 
     <Fact>

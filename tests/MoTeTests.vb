@@ -139,8 +139,28 @@ Public Class MoTeTests
         File.Delete(sHandbuch)
         Assert.False(Gui.LaufMit(Function() New FrmMoTe().mnuHelp.Enabled))
         File.WriteAllText(sHandbuch, "%PDF-1.4")
-        Assert.True(Gui.LaufMit(Function() New FrmMoTe().mnuHelp.Enabled))
-        File.Delete(sHandbuch)
+        ' ein xdg-open vorn im PATH, das nur aufschreibt, was es öffnen soll
+        Dim sBin As String = AuswertTests.Ordner()
+        Dim sAufruf As String = Path.Combine(sBin, "aufruf.txt")
+        File.WriteAllText(Path.Combine(sBin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > " & sAufruf & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(sBin, "xdg-open")).WaitForExit()
+        Dim sPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", sBin & ":" & sPath)
+        Try
+            Gui.Lauf(Sub()
+                         Dim f As New FrmMoTe()
+                         Assert.True(f.mnuHelp.Enabled)
+                         f.mnuHelp.PerformClick()
+                     End Sub)
+            For i As Integer = 1 To 50
+                If File.Exists(sAufruf) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(sHandbuch, File.ReadAllText(sAufruf).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", sPath)
+            File.Delete(sHandbuch)
+        End Try
     End Sub
 
     <Fact>
@@ -163,16 +183,26 @@ End Class
 Public Class InstallTests
     <Fact>
     Public Sub InstallutilLegtDatenordnerAnUndProtokolliert()
-        Dim sLog As String = Path.Combine(PathUtils.GetProgramDataDir(), "MoTeInstall.log")
-        File.Delete(sLog)
-        ' der Wirt des Installers: Monos installutil auf MoTe.exe (ein Pfad mit "/" vorn wäre eine Option)
-        Dim info As New ProcessStartInfo("mono", "/usr/lib/mono/4.5/installutil.exe MoTe.exe") With {
-            .WorkingDirectory = Path.GetDirectoryName(GetType(InstallHelper).Assembly.Location), .UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p As Process = Process.Start(info)
-            p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-        End Using
-        Assert.True(Directory.Exists(PathUtils.GetProgramDataDir()))
-        Assert.Contains("Pfadzugriffe werden gesetzt: '" & PathUtils.GetProgramDataDir() & "'", File.ReadAllText(sLog))
+        Dim sDir As String = PathUtils.GetProgramDataDir()
+        Dim sLog As String = Path.Combine(sDir, "MoTeInstall.log")
+        ' eine neue Maschine: der Datenordner fehlt (der vorhandene wird beiseitegelegt)
+        Dim bDa As Boolean = Directory.Exists(sDir)
+        If bDa Then Directory.Move(sDir, sDir & ".vorher")
+        Try
+            ' der Wirt des Installers: Monos installutil auf MoTe.exe (ein Pfad mit "/" vorn wäre eine Option)
+            Dim info As New ProcessStartInfo("mono", "/usr/lib/mono/4.5/installutil.exe MoTe.exe") With {
+                .WorkingDirectory = Path.GetDirectoryName(GetType(InstallHelper).Assembly.Location), .UseShellExecute = False, .RedirectStandardOutput = True}
+            Using p As Process = Process.Start(info)
+                p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+            End Using
+            Assert.True(Directory.Exists(sDir))
+            Assert.Contains("Pfadzugriffe werden gesetzt: '" & sDir & "'", File.ReadAllText(sLog))
+        Finally
+            If bDa Then
+                If Directory.Exists(sDir) Then Directory.Delete(sDir, True)
+                Directory.Move(sDir & ".vorher", sDir)
+            End If
+        End Try
     End Sub
 End Class
