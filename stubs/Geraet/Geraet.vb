@@ -1,6 +1,7 @@
 ' Device stand-in (not MoTe's code): a data logger that answers MoTe's IEC requests over TCP on
 ' 127.0.0.1, with 7-bit characters and even parity as ModEther sends and expects them.
-'   mono Geraet.exe <Port> [<Gerätename> [<Passwort>]]
+'   mono Geraet.exe <Port> [<Gerätename> [<Passwort> [<Seriennummer> [<Fehlerflags> [<Batteriekapazität>]]]]]
+' The last three are the header items C.1.0, F.F and C.6.1 (defaults 12345678, 0000, 85%).
 ' A "/?...!" request (after optional NULs, with "P" and the password, "G" and the multiplexer port)
 ' is answered with the identification line /ABC5<Name> V1.0, then an STX ... ETX block and its BCC:
 ' for a data request (ending in ddMMyy end and begin) one record per day, newest first, named by
@@ -16,11 +17,18 @@ Public Class Station
     Private ReadOnly _sName As String
     Private ReadOnly _sPasswort As String
     Private ReadOnly _kanaele As New Dictionary(Of String, String)
+    Private ReadOnly _sSerienNr As String
+    Private ReadOnly _sFehler As String
+    Private ReadOnly _sBatterie As String
 
-    Public Sub New(ByVal iPort As Integer, ByVal sName As String, ByVal sPasswort As String)
+    Public Sub New(ByVal iPort As Integer, ByVal sName As String, ByVal sPasswort As String,
+                   Optional ByVal sSerienNr As String = "12345678", Optional ByVal sFehler As String = "0000", Optional ByVal sBatterie As String = "85%")
         _listener = New TcpListener(IPAddress.Loopback, iPort)
         _sName = sName
         _sPasswort = sPasswort
+        _sSerienNr = sSerienNr
+        _sFehler = sFehler
+        _sBatterie = sBatterie
         Dim bGeraet As Boolean = False
         Dim sKatalog As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Station).Assembly.Location), "MOTE_GER.CSV")
         For Each sZeile As String In IO.File.ReadAllLines(sKatalog)
@@ -124,7 +132,7 @@ Public Class Station
             For Each c As Char In sRoh.Substring(0, sRoh.Length - 2)
                 bcc = bcc Xor AscW(c)
             Next
-            zeilen = New List(Of String) From {"C.1.0(12345678)", "0.9.1(" & If(bcc.ToString("X2") = sRoh.Substring(sRoh.Length - 2), "00", "06") & ")"}
+            zeilen = New List(Of String) From {"C.1.0(" & _sSerienNr & ")", "0.9.1(" & If(bcc.ToString("X2") = sRoh.Substring(sRoh.Length - 2), "00", "06") & ")"}
         ElseIf sRumpf.Length > 12 AndAlso IsNumeric(sRumpf.Substring(sRumpf.Length - 12)) Then
             Dim sKanal As String = sRumpf.Substring(0, sRumpf.Length - 12)
             Dim sDatenNr As String = If(_kanaele.ContainsKey(sKanal), _kanaele(sKanal), sKanal)
@@ -141,10 +149,10 @@ Public Class Station
         Return True
     End Function
 
-    Private Shared Function Kopf() As List(Of String)
+    Private Function Kopf() As List(Of String)
         Dim jetzt As Date = Now
         Dim iZone As Integer = CInt(TimeZoneInfo.Local.GetUtcOffset(jetzt).TotalHours)
-        Return New List(Of String) From {"F.F(0000)", "C.1.0(12345678)", "C.6.1(85%)", "C.6.2(" & jetzt.AddYears(2).ToString("yy-MM-dd") & ")",
+        Return New List(Of String) From {"F.F(" & _sFehler & ")", "C.1.0(" & _sSerienNr & ")", "C.6.1(" & _sBatterie & ")", "C.6.2(" & jetzt.AddYears(2).ToString("yy-MM-dd") & ")",
             "0.9.2(" & jetzt.ToString("yy-MM-dd") & ")", "0.9.1(" & jetzt.ToString("HH:mm:ss") & ")",
             "0.9.0(" & jetzt.ToString("yyMMddHHmmss") & If(iZone < 0, "-", "+") & Math.Abs(iZone).ToString("00") & ")"}
     End Function
@@ -180,7 +188,8 @@ End Class
 
 Module Programm
     Sub Main(ByVal args() As String)
-        Dim station As New Station(CInt(args(0)), If(args.Length > 1, args(1), "VC2"), If(args.Length > 2, args(2), ""))
+        Dim station As New Station(CInt(args(0)), If(args.Length > 1, args(1), "VC2"), If(args.Length > 2, args(2), ""),
+                                   If(args.Length > 3, args(3), "12345678"), If(args.Length > 4, args(4), "0000"), If(args.Length > 5, args(5), "85%"))
         station.Starten()
         Console.WriteLine("Gerät " & If(args.Length > 1, args(1), "VC2") & " auf 127.0.0.1:" & station.Port)
         Threading.Thread.Sleep(Threading.Timeout.Infinite)

@@ -262,7 +262,8 @@ static void bericht(Auftrag *a, int monat)
     FILE *f = quelle_ziel(a, &t);
     if (!f) return;
     fprintf(f, "%s\r\n\r\n", hole(a, "Versorger"));
-    fprintf(f, "%s  Gerät %s", monat ? "Monatsauswertung" : "Lastprofilauswertung", hole(a, "GerName"));
+    /* "Gerät" in Windows-1252 (Latin-1), the single-byte code page the program reads */
+    fprintf(f, "%s  Ger\344t %s", monat ? "Monatsauswertung" : "Lastprofilauswertung", hole(a, "GerName"));
     if (item(&t, "C.1.0(", wert, sizeof wert)) fprintf(f, "  Nr. %s", wert);
     fprintf(f, "  Kanal %s\r\n\r\n", hole(a, "KanName"));
     char akt[8] = "";
