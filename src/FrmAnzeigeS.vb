@@ -14,12 +14,15 @@ Friend Class FrmAnzeigeS
         ' Ausgaben Anzeige schließen
         On Error GoTo L0
         ' This closes the file handle used for paging before printing and sets the page count to
-        ' 0. The FormClosed call to it then does nothing.
+        ' 0. The FormClosed call to it then does nothing. If printing fails, the error is shown and
+        ' the file is opened again, so the pages can still be turned.
         AnzeigeSDateiSchließen()
         DruckeTextDatei(Anzeige.DateiName)
         Close()
         Exit Sub
 L0:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Drucken")
+        AnzeigeSDateiLaden()
     End Sub
 
     Private Sub BefSchließen_Click(eventSender As Object, eventArgs As EventArgs) Handles BefSchließen.Click

@@ -49,7 +49,7 @@ Partial Friend Class FrmEht
 
     End Sub
 
-    Private Sub Starten()
+    Private Function Starten() As Boolean
 
         Dim s As String
 
@@ -61,13 +61,14 @@ Partial Friend Class FrmEht
 
         ' Log File öffnen
         s = CStr(Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT"))
-        ' If the log cannot be opened, no header is written.
-        If Not DateiTAOpen(s, LogFile) Then Exit Sub
+        ' If the log cannot be opened, no header is written and polling does not start.
+        If Not DateiTAOpen(s, LogFile) Then Return False
 
         ' Header ins Log schreiben
         PrintLine(LogFile, New String("*"c, 65))
         PrintLine(LogFile, "EHT-Einlesen gestartet, Uhrzeit: " & CStr(Now))
-    End Sub
+        Return True
+    End Function
 
     'Senden eines Strings und ausgeben des Empfangs.
     Private Sub Stoppen()
@@ -91,9 +92,8 @@ Partial Friend Class FrmEht
             Stoppen()
         Else
             ' Starten (also Auswertschleife einschalten)
-            Starten()
-            ' The timer starts only after Starten, so the first tick finds the log already opened.
-            Timer1.Enabled = True
+            ' The timer starts only after Starten opened the log, so the first tick finds it open.
+            Timer1.Enabled = Starten()
         End If
 
         ' Je nach Auswertschleife den Text des Turn-Buttons

@@ -80,10 +80,10 @@ Friend Class FrmKunEdit
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, not only the first, so the fields are reset or reloaded each
-    ''' time the dialog regains focus.
+    ''' This runs once, when the dialog is first shown, so input survives a message box or a switch
+    ''' to another window.
     ''' </summary>
-    Private Sub FrmKunEdit_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+    Private Sub FrmKunEdit_Shown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Shown
 
         If bKunNeu Then
             KundeIni()

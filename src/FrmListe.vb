@@ -134,7 +134,7 @@ Partial Friend Class FrmListe
 			FCode = FCode And (Not &H1S)
 		Else 
 			FehlerBitToText = "(siehe Meldebuch)"
-			FCode = FCode And (Not &HF000)
+			FCode = FCode And (Not &HF000S)
 		End If
 	End Function
 

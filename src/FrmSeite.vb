@@ -13,6 +13,10 @@ Friend Class FrmSeite
     Private Sub BefOK_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles BefOK.Click
         Dim AOben As Single, ALinks As Single, ASize As Short, AAbstand As Single
 
+        If Not (IsNumeric(SOben.Text) And IsNumeric(SLinks.Text)) Then
+            MsgBox("Bitte die Ränder als Zahl in cm eingeben", MsgBoxStyle.Exclamation, "Seite einrichten")
+            Exit Sub
+        End If
         AOben = CSng(SOben.Text)
         ALinks = CSng(SLinks.Text)
         ASize = CShort(VB6.GetItemString(SSize, SSize.SelectedIndex))
@@ -32,8 +36,7 @@ Friend Class FrmSeite
             .SObenTwips = AOben * 567
             .SLinks = ALinks
             .SLinksTwips = ALinks * 567
-            ' Stores the list index, not the value, because Activated restores the selection by
-            ' index.
+            ' Stores the list index, not the value, because Load restores the selection by index.
             .SSize = SSize.SelectedIndex
             .SSizeDots = ASize
             .SAbstand = SAbstand.SelectedIndex
@@ -46,14 +49,13 @@ Friend Class FrmSeite
     End Sub
 
 
-    Private Sub FrmSeite_Activated(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Activated
+    Private Sub FrmSeite_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
         SOben.Text = VB6.Format(Einst.SOben, "0.0#")
         SLinks.Text = VB6.Format(Einst.SLinks, "0.0#")
         SSize.SelectedIndex = Einst.SSize
         SAbstand.SelectedIndex = Einst.SAbstand
         ' Handlers are attached only after the stored values are written, so that formatting does
-        ' not trigger the range check. Removing first stops repeated activation from attaching
-        ' them twice.
+        ' not trigger the range check. Removing first makes sure each is attached only once.
         RemoveHandler SOben.TextChanged, AddressOf SOben_TextChanged
         RemoveHandler SLinks.TextChanged, AddressOf SLinks_TextChanged
         AddHandler SOben.TextChanged, AddressOf SOben_TextChanged

@@ -60,7 +60,7 @@ Public Class MoTeAswDll
     ''' native import.
     ''' </summary>
     Public Shared Function AswVersion() As String
-        Dim sb As New System.Text.StringBuilder()
+        Dim sb As New System.Text.StringBuilder(C_StringLength)
         AswVersion(sb)
         Return sb.ToString
     End Function

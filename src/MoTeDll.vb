@@ -56,7 +56,7 @@ Public Class MoTeDll
     ''' name.
     ''' </summary>
     Public Shared Function Version() As String
-        Dim sb As New System.Text.StringBuilder()
+        Dim sb As New System.Text.StringBuilder(C_StringLength)
         AswVersion(sb)
         Return sb.ToString
     End Function

@@ -862,7 +862,7 @@ Module ModAbruf
             If Einst.Namensgebung = 0 Then
                 sMopDatei = Einst.VDaten & "\" & GetNextMOPName(Einst.VDaten & "\")
             End If
-            sTelDatei = System.IO.Path.Combine(Einst.VDaten, String.Format("TELEGRAM_{0}.TMP", System.IO.Path.GetFileNameWithoutExtension(System.IO.Path.GetTempFileName())))
+            sTelDatei = System.IO.Path.Combine(Einst.VDaten, String.Format("TELEGRAM_{0}.TMP", System.IO.Path.GetFileNameWithoutExtension(System.IO.Path.GetRandomFileName())))
             sSavDatei = System.IO.Path.Combine(Einst.VDaten, "TELEGRAM.SAV")
             ' For a type 1 device, channel 4 with channel 3 selected, or channel 6 with channel 5,
             ' copies the telegram of the previous channel (the last Auftrag.Quelle) instead of
@@ -1069,12 +1069,13 @@ Module ModAbruf
         ''' Structures get no field initializers, so this must run before use. It also reallocates
         ''' DKan and Kan, which clears every channel selection, and fills DPass and Pass with NUL
         ''' characters. Callers such as AbrufZeitNext and AbrufSofortNext therefore lose these
-        ''' fields, and they are set again per station.
+        ''' fields, and they are set again per station. The orders M, L and P keep their interval,
+        ''' which AbrufSofortNext and AbrufZeitNext copy; only an unset one gets the NUL default.
         ''' </summary>
         Public Sub Initialize()
-            M.Initialize()
-            L.Initialize()
-            P.Initialize()
+            If M.Intervall Is Nothing Then M.Initialize()
+            If L.Intervall Is Nothing Then L.Initialize()
+            If P.Intervall Is Nothing Then P.Initialize()
             ReDim DKan(5)
             ReDim Kan(7)
             DPass = New String(vbNullChar, 6)

@@ -118,28 +118,36 @@ Module ModAnzeige
         ' lines.
         Dim linesPerPage As Single = e.MarginBounds.Height * 0.72F / _printFont.GetHeight(e.Graphics)
         Dim line As String = Nothing
-        ' Read each line of the file.
-        While count < linesPerPage
-            line = _streamToPrint.ReadLine()
-            If line Is Nothing Then Exit While
-            ' A line starting with a form feed ends the page. That line is consumed and not
-            ' printed.
-            If Left(line, 1) = Chr(12) Then
-                ' Formfeed
-                Exit While
-            End If
-            ' Calculate the next line position based on the 
-            ' number of lines printed and the height of the font.
-            yPos = topMargin + (count * _printFont.GetHeight(e.Graphics))
-            ' Write the line.
-            e.Graphics.DrawString(line, _printFont, Brushes.Black, xPos, yPos, New StringFormat)
-            ' Increment the number of lines printed.
-            count += 1
-        End While
+        ' With a page range chosen in the dialog, the pages before it are read here without being
+        ' drawn, so they take no sheet, and printing ends after its last page.
+        Dim bBereich As Boolean = p.PrinterSettings.PrintRange = PrintRange.SomePages
+        Do
+            count = 0
+            ' Read each line of the file.
+            While count < linesPerPage
+                line = _streamToPrint.ReadLine()
+                If line Is Nothing Then Exit While
+                ' A line starting with a form feed ends the page. That line is consumed and not
+                ' printed.
+                If Left(line, 1) = Chr(12) Then
+                    ' Formfeed
+                    Exit While
+                End If
+                ' Calculate the next line position based on the 
+                ' number of lines printed and the height of the font.
+                yPos = topMargin + (count * _printFont.GetHeight(e.Graphics))
+                ' Write the line.
+                If Not bBereich Or _iPage >= p.PrinterSettings.FromPage Then e.Graphics.DrawString(line, _printFont, Brushes.Black, xPos, yPos, New StringFormat)
+                ' Increment the number of lines printed.
+                count += 1
+            End While
+            If Not bBereich Or _iPage >= p.PrinterSettings.FromPage Or _streamToPrint.Peek() = -1 Then Exit Do
+            _iPage = _iPage + 1
+        Loop
 
         ' If more lines exist, print another page.
-        If Not line Is Nothing Then
-            ' A line is still held here when the page filled up or a form feed ended it.
+        If _streamToPrint.Peek() <> -1 And Not (bBereich And _iPage >= p.PrinterSettings.ToPage) Then
+            ' Text is still left when the page filled up or a form feed ended it.
             e.HasMorePages = True
             _iPage = _iPage + 1
         Else

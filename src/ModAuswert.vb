@@ -195,6 +195,9 @@ Public Module ModAuswert
                 If MonSatz.ToLower.Contains(MTid) Then Exit Do
                 i -= 1
             Loop
+            ' Without a record for this file nothing is read, so no other file's channel or name is
+            ' taken.
+            If i < 0 Then i = M.Count
             '   gefundenen Monatssatz auswerten, aber nur bis zum Ende des Datensatzes oder bis zum nächsten Datensatzbeginn
             For i = i + 1 To M.Count - 1
                 MonSatz = M(i)
@@ -353,9 +356,8 @@ Public Module ModAuswert
             sZeile = ""
             Dim iZeile As Short = 1
             Do While EOF(VIPut) = False
-                ' Input reads comma- or quote-delimited fields, not whole lines. A line containing
-                ' commas is written out as several lines.
-                Input(VIPut, sZeile)
+                ' Whole lines are copied, commas and quotes included.
+                sZeile = LineInput(VIPut)
                 PrintLine(VIOut, sZeile)
                 ' The first form feed follows 60 lines. Because the counter restarts at 1 and is
                 ' then incremented, every later page holds 59 lines.

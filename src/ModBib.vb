@@ -105,9 +105,10 @@ Fehler:
             If Len(sHexTrim) > 0 Then
                 Dim result As Integer
                 ' The "&H" prefix makes CInt read the text as hexadecimal; empty, blank or
-                ' unparsable input returns 0.
+                ' unparsable input returns 0. The low 16 bits are taken as signed, so "8000" gives
+                ' -32768.
                 result = CInt("&H" & sHexTrim)
-                HexStrToInt = CShort(result And &HFFFF)
+                HexStrToInt = CShort((result << 16) >> 16)
                 Exit Function
             End If
         Catch ex As Exception

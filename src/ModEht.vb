@@ -12,7 +12,7 @@ Module ModEht
     Public Eht As EhtTyp
 
     'DLL from 14.02.07
-    Private Const K_DLLVersErwartet As Single = 1.1!
+    Private Const K_DLLVersErwartet As Double = 1.1
 
     Public EhtDLLVersion As String
 
@@ -31,16 +31,17 @@ Module ModEht
     End Function
 
     Public Function EhtComm(ByRef sBef As String) As String
-        Eht.sBef = CChar(sBef & Chr(0))
-        ' Each buffer has room for 256 characters, which the DLL fills.
-        Dim Bef As New StringBuilder(256)
-        Dim Pfad As New StringBuilder(256)
-        Dim Port As New StringBuilder(256)
+        Eht.sBef = sBef & Chr(0)
+        ' Each buffer holds the command, path and port set up by EhtSetup, with room for 256
+        ' characters, which the DLL fills.
+        Dim Bef As New StringBuilder(Eht.sBef, 256)
+        Dim Pfad As New StringBuilder(Eht.sPfad, 256)
+        Dim Port As New StringBuilder(Eht.sPort, 256)
         Dim RetVal As New StringBuilder(256)
         HTDll.HtComm(Bef, Pfad, Port, RetVal)
-        Eht.sBef = CChar(Bef.ToString())
-        Eht.sPfad = CChar(Pfad.ToString())
-        Eht.sPort = CChar(Port.ToString())
+        Eht.sBef = Bef.ToString()
+        Eht.sPfad = Pfad.ToString()
+        Eht.sPort = Port.ToString()
         Eht.sRetVal = RetVal.ToString()
         ' The reply is cut at its first Chr(0) before it is returned.
         EhtComm = StringToB(Eht.sRetVal)
@@ -50,8 +51,8 @@ Module ModEht
     ' Die Übertragungsparameter einstellen.
     Public Sub EhtSetup()
         ' The path and port text end in Chr(0) for the DLL; port 3 gives "COM3".
-        Eht.sPfad = CChar(Einst.VDaten & Chr(0))
-        Eht.sPort = CChar("COM" & Einst.DPort.ToString & Chr(0))
+        Eht.sPfad = Einst.VDaten & Chr(0)
+        Eht.sPort = "COM" & Einst.DPort.ToString & Chr(0)
     End Sub
     Public Sub EhtIni(ByVal frm As FrmMoTe)
         ' eine Fehleranzeige kommt etwas später.
@@ -89,9 +90,9 @@ L1:
     ''' SizeConst gives the fixed character length of each field.
     ''' </summary>
     Public Structure EhtTyp
-        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=10)> Public sBef As Char
-        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=100)> Public sPfad As Char
-        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=8)> Public sPort As Char
+        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=10)> Public sBef As String
+        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=100)> Public sPfad As String
+        <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=8)> Public sPort As String
         <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, sizeconst:=50)> Public sRetVal As String
     End Structure
 End Module

@@ -75,9 +75,10 @@ Module ModPeriode
         With Periode(Index)
             If .Tag <> -1 Then
                 Intervall = "M"
-                ' Tag must be a valid day of the current month, otherwise New Date throws.
-                ZeitEnd = New Date(ZeitNow.Year, ZeitNow.Month, .Tag, .Std, .Min, 0)
-                If ZeitEnd < ZeitNow Then ZeitEnd = ZeitEnd.AddMonths(1)
+                ' A Tag past the end of a month means its last day, so Tag=31 falls on 30 April.
+                ZeitEnd = New Date(ZeitNow.Year, ZeitNow.Month, 1, .Std, .Min, 0)
+                If ZeitEnd.AddDays(Math.Min(.Tag, Date.DaysInMonth(ZeitEnd.Year, ZeitEnd.Month)) - 1) < ZeitNow Then ZeitEnd = ZeitEnd.AddMonths(1)
+                ZeitEnd = ZeitEnd.AddDays(Math.Min(.Tag, Date.DaysInMonth(ZeitEnd.Year, ZeitEnd.Month)) - 1)
                 ZeitBeg = ZeitEnd.AddMonths(-1)
                 ' The monthly window starts on day 1 of the month before ZeitEnd. Example: Tag=5,
                 ' 06:00, now 10 March gives ZeitEnd 5 April 06:00 and ZeitBeg 1 March 00:00.

@@ -52,16 +52,16 @@ Module ModV24
 	Private C_Komm_TXT As String = System.IO.Path.Combine(IniFileUtils.GetConfigFilePath(), "Kommunikation.txt")
 
 	''' <summary>
-	''' Reads only when exactly one character is pending. With zero or several pending it returns 0,
-	''' which looks the same as a received character with code 0. The serial link is checked before
-	''' the network link.
+	''' Reads one character when at least one is pending; the rest stay for the next call. With none
+	''' pending it returns 0, which looks the same as a received character with code 0. The serial
+	''' link is checked before the network link.
 	''' </summary>
 	Public Function v24getch(ByVal frm As FrmAbruf) As Short
 		Dim TestStr As String
 
 		If Not frm.FSerialCom Is Nothing Then
-			If frm.FSerialCom.RxCount = 1 Then
-				TestStr = frm.FSerialCom.ReadData()
+			If frm.FSerialCom.RxCount > 0 Then
+				TestStr = frm.FSerialCom.ReadData(True)
 				If bV24Debug = True Then
 					FileOpen(62, C_Komm_TXT, OpenMode.Append)
 					' CChar takes the first character of the string read.
@@ -73,8 +73,8 @@ Module ModV24
 		End If
 
 		If Not frm.FTCPClient Is Nothing Then
-			If frm.FTCPClient.RxCount = 1 Then
-				TestStr = frm.FTCPClient.GetData()
+			If frm.FTCPClient.RxCount > 0 Then
+				TestStr = frm.FTCPClient.GetData(True)
 				If bV24Debug = True Then
 					FileOpen(62, C_Komm_TXT, OpenMode.Append)
 					Print(62, Chr(MyHelper.AscB(CChar(TestStr))))

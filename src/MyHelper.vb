@@ -396,6 +396,7 @@ Public Class MyHelper
         Dim btn As Button = CType(sender, Button)
         Cursor.Current = Cursors.Default
         RemoveHandler btn.Paint, AddressOf MyHelper.BtnPaint_MouseMove
+        RemoveHandler btn.Paint, AddressOf MyHelper.BtnPaint
         AddHandler btn.Paint, AddressOf MyHelper.BtnPaint
     End Sub
 
@@ -403,6 +404,7 @@ Public Class MyHelper
         Dim btn As Button = CType(sender, Button)
         Cursor.Current = Cursors.Hand
         RemoveHandler btn.Paint, AddressOf MyHelper.BtnPaint
+        RemoveHandler btn.Paint, AddressOf MyHelper.BtnPaint_MouseMove
         AddHandler btn.Paint, AddressOf MyHelper.BtnPaint_MouseMove
     End Sub
 

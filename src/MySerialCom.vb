@@ -104,11 +104,11 @@ Public Class MySerialCom
     End Property
 
     ''' <summary>
-    ''' All text received so far.
+    ''' All text received so far, or only its first character.
     ''' </summary>
-    Public Function ReadData() As String
+    Public Function ReadData(Optional ByVal bEinZeichen As Boolean = False) As String
         If Not FSerialCOM.IsOpen OrElse FSerialCOM.BytesToRead = 0 Then Return ""
-        Dim s As String = FSerialCOM.ReadExisting()
+        Dim s As String = If(bEinZeichen, ChrW(FSerialCOM.ReadChar()), FSerialCOM.ReadExisting())
         Trace(MessageType.Incoming, s, FCBTrace)
         Return s
     End Function

@@ -73,11 +73,11 @@ Public Class MyTCPSocket
     End Sub
 
     ''' <summary>
-    ''' All text received so far, "" when none.
+    ''' All text received so far, or only its first character; "" when none.
     ''' </summary>
-    Public Function GetData() As String
+    Public Function GetData(Optional ByVal bEinZeichen As Boolean = False) As String
         If _client Is Nothing OrElse Not _client.Connected OrElse _client.Available = 0 Then Return ""
-        Dim b(_client.Available - 1) As Byte
+        Dim b(If(bEinZeichen, 0, _client.Available - 1)) As Byte
         Dim n As Integer = _client.GetStream().Read(b, 0, b.Length)
         Dim s As String = _kodierung.GetString(b, 0, n)
         MySerialCom.Trace(MessageType.Incoming, s, FCBTrace)

@@ -97,7 +97,7 @@ Public Class Kernel32
     End Sub
 
     <Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint:="GetCurrentDirectory", SetLastError:=True)>
-    Public Shared Function GetCurrentDirectory(ByVal nBufferLength As Integer, ByVal lpBuffer As String) As Integer
+    Public Shared Function GetCurrentDirectory(ByVal nBufferLength As Integer, ByVal lpBuffer As System.Text.StringBuilder) As Integer
     End Function
 
     <Runtime.InteropServices.DllImport("kernel32.dll", EntryPoint:="SetCurrentDirectory", SetLastError:=True)>

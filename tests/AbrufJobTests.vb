@@ -79,6 +79,8 @@ Public Class AbrufJobTests
         Dim sTrace As String = File.ReadAllText(Path.Combine(IniFileUtils.GetConfigFilePath(), "Kommunikation.log"))
         Assert.Contains(" -> /?P000000K1", sTrace)
         Assert.Contains(" <- /ABC5VC2 V1.0<0D><0A>", sTrace)
+        ' Der sofortige Auftrag behält sein Intervall
+        Assert.Equal("E", ModAbruf.FAbruf.Intervall)
         ModAbruf.FAbruf.FCBTrace = Nothing
     End Sub
 
@@ -143,5 +145,40 @@ Public Class AbrufJobTests
                  End Sub)
         Assert.False(File.Exists(sDatei))
         Assert.True(File.Exists(Path.ChangeExtension(sDatei, "BAK")))
+    End Sub
+
+    ''' <summary>
+    ''' Druckt sText über ModAnzeige.PrintPage, wie pd es nach dem Druckdialog aufruft (hier ist kein
+    ''' Drucker); gibt die Zahl der Seiten und den danach ungelesenen Text zurück.
+    ''' </summary>
+    Private Shared Function Drucken(ByVal sText As String, ByVal pd As Drawing.Printing.PrintDocument, ByRef sRest As String) As Integer
+        Dim t As Type = GetType(FrmAbruf).Assembly.GetType("MoTe.ModAnzeige")
+        Dim leser As New StreamReader(New MemoryStream(Text.Encoding.Default.GetBytes(sText)))
+        t.GetField("_streamToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, leser)
+        t.GetField("_printFont", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, ModAnzeige.DruckerInitialisieren(10S))
+        t.GetField("_iPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, 1)
+        Dim n As Integer = 0
+        Using bild As New Drawing.Bitmap(850, 1100), g As Drawing.Graphics = Drawing.Graphics.FromImage(bild)
+            Dim e As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(100, 100, 650, 900), New Drawing.Rectangle(0, 0, 850, 1100), Nothing)
+            Do
+                n += 1
+                t.GetMethod("PrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {pd, e})
+            Loop While e.HasMorePages AndAlso n < 10
+        End Using
+        sRest = leser.ReadToEnd()
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub DruckNurDerGewaehlteSeitenbereich()
+        Dim sRest As String = ""
+        Using pd As New Drawing.Printing.PrintDocument()
+            ' im Druckdialog Seiten 2 bis 2 gewählt
+            pd.PrinterSettings.PrintRange = Drawing.Printing.PrintRange.SomePages
+            pd.PrinterSettings.FromPage = 2
+            pd.PrinterSettings.ToPage = 2
+            Assert.Equal(1, Drucken("A" & vbCrLf & Chr(12) & vbCrLf & "B" & vbCrLf & Chr(12) & vbCrLf & "C" & vbCrLf, pd, sRest))
+            Assert.Equal("C" & vbCrLf, sRest)
+        End Using
     End Sub
 End Class

@@ -63,6 +63,7 @@ Public Class AbrufTests
         Dim geraet As New Global.Geraet.Station(0, "VC2", "")
         geraet.Starten()
         Dim k As KundenTyp = Station("127.0.0.1:" & geraet.Port, "000000")
+        Dim iTemp As Integer = Directory.GetFiles(Path.GetTempPath(), "tmp*.tmp").Length
         Try
             Gui.Lauf(Sub()
                          Dim f As New FrmEinzel()
@@ -75,6 +76,8 @@ Public Class AbrufTests
             geraet.Beenden()
         End Try
         Assert.Equal("S01 IP-Connect K01ok  Z00:ok ", Protokoll())
+        ' Der Kanal hinterlässt keine leere Datei im Temp-Ordner
+        Assert.Equal(iTemp, Directory.GetFiles(Path.GetTempPath(), "tmp*.tmp").Length)
         Dim sTelegramm As String = Path.Combine(Einst.VDaten, "12345678D." & Right(CStr(Today.Year), 1) & Hex(Today.Month) & If(Today.Day > 9, Chr(Asc("A") + Today.Day - 10), CStr(Today.Day)))
         Assert.Contains("K15.1(" & Today.ToString("ddMMyy") & ")", File.ReadAllText(sTelegramm))
         Dim sExport As String = Path.Combine(Einst.VExport, "_" & Path.GetFileName(sTelegramm))
@@ -161,6 +164,10 @@ Public Class AbrufTests
         Assert.Equal("M", a.Intervall)
         Assert.Equal(New Date(a.ZeitEnd.AddMonths(-1).Year, a.ZeitEnd.AddMonths(-1).Month, 1), a.ZeitBeg)
         Assert.True(a.ZeitEnd > Now AndAlso a.ZeitEnd <= Now.AddMonths(1) AndAlso a.ZeitEnd.Day = 28)
+        ' Tag 31 ist in kürzeren Monaten deren letzter Tag
+        ModPeriode.Periode(0).Tag = 31
+        a = ModPeriode.PeriodeNext()
+        Assert.True(a.ZeitEnd > Now AndAlso a.ZeitEnd.Day = Date.DaysInMonth(a.ZeitEnd.Year, a.ZeitEnd.Month))
         ModPeriode.PeriodeIni()
         ModPeriode.Periode(1).Std = 6
         ModPeriode.Periode(1).Min = 0
@@ -176,6 +183,31 @@ Public Class AbrufTests
         Assert.Equal(a.ZeitEnd.AddDays(-1), a.ZeitBeg)
         Assert.True(a.ZeitEnd > Now AndAlso a.ZeitEnd <= Now.AddHours(1) AndAlso a.ZeitEnd.Minute = 30)
         Assert.Equal(a.ZeitEnd, a.AbrZeit)
+    End Sub
+
+    <Fact>
+    Public Sub V24GetchLiestJeAufrufEinZeichen()
+        Dim frei As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        frei.Start()
+        Dim zeichen As New List(Of Short)
+        Gui.Lauf(Sub()
+                     Dim f As New FrmAbruf()
+                     f.InitTCPClient(True)
+                     Assert.True(f.FTCPClient.Connect("127.0.0.1", CType(frei.LocalEndpoint, Net.IPEndPoint).Port, 2000))
+                     Using c As Net.Sockets.TcpClient = frei.AcceptTcpClient()
+                         c.GetStream().Write({65, 66}, 0, 2)
+                         For i As Integer = 1 To 50
+                             If f.FTCPClient.RxCount = 2 Then Exit For
+                             Threading.Thread.Sleep(20)
+                         Next
+                         For i As Integer = 1 To 3
+                             zeichen.Add(ModV24.v24getch(f))
+                         Next
+                     End Using
+                     f.InitTCPClient(False)
+                 End Sub)
+        frei.Stop()
+        Assert.Equal({65S, 66S, 0S}, zeichen)
     End Sub
 
     <Fact>

@@ -51,7 +51,7 @@ Public Class AuswertTests
     <Fact>
     Public Sub AuswertenZeigtBerichtSeitenweise()
         Ordner()
-        Dim sTel As String = Telegramm("VC2", "0000")
+        Dim sTel As String = Telegramm("VC2", "0000").Replace("C.6.1(85%)", "C.6.1(85%,""voll"")")
         For i As Integer = 1 To 120
             sTel = sTel.Replace("!" & vbCrLf, "K16.2(" & (New Date(2026, 1, 1)).AddDays(i).ToString("ddMMyy") & ")(" & i & ")" & vbCrLf & "!" & vbCrLf)
         Next
@@ -70,8 +70,45 @@ Public Class AuswertTests
                  End Sub)
         Assert.Equal(2, seiten.Count)
         Assert.StartsWith("Rohtelegramm|Seite 1 von 3|/ABC5VC2 V1.0", seiten(0))
+        Assert.Contains("C.6.1(85%,""voll"")" & vbCrLf, seiten(0))
         Assert.StartsWith("Monatsauswertung|Seite 1 von 1|", seiten(1))
         Assert.Contains("01.2026    30 Tage   Summe      465.000", seiten(1))
+    End Sub
+
+    <Fact>
+    Public Sub NeuerNameOhneIndexsatzNimmtKeinenFremden()
+        Ordner()
+        File.WriteAllLines(ModAuswert.K_IndexFile, {"<index>", "<telegramm datei=""andere"">", "<kanal>DATEN</kanal>", "<geraetename>4711</geraetename>", "</telegramm>"})
+        ModAuswert.Auftrag.Initialize()
+        ModAuswert.Auftrag.Quelle = Path.Combine(Einst.VDaten, "TELEGRAM_x.TMP")
+        File.WriteAllText(ModAuswert.Auftrag.Quelle, Telegramm("VC2", "0000"))
+        ModAuswert.IndexToChemnitz(1, "E", 2)
+        Assert.DoesNotContain("4711", ModAuswert.Auftrag.Quelle)
+    End Sub
+
+    <Fact>
+    Public Sub DruckfehlerWirdGemeldetUndDieSeitenBleiben()
+        Dim sDatei As String = Path.Combine(Ordner(), "BERICHT.TXT")
+        File.WriteAllText(sDatei, "Bericht" & vbCrLf)
+        Gui.Meldungen.Clear()
+        Dim sSeite As String = ""
+        Gui.Lauf(Sub()
+                     ModAnzeige.Anzeige.DateiName = sDatei
+                     Dim f As New FrmAnzeigeS()
+                     f.Show()
+                     ' Dieser Rechner hat keinen Drucker: OK im Druckdialog schlägt fehl
+                     Gui.BeiFormular = Sub(d)
+                                           Dim drucken As Button = MyHelper.FindAllControls(New List(Of Control), d).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "OK")
+                                           If drucken IsNot Nothing Then drucken.PerformClick()
+                                       End Sub
+                     f.BefDrucken.PerformClick()
+                     Assert.True(f.Visible)
+                     ' die Seite lässt sich weiter aufschlagen
+                     GetType(FrmAnzeigeS).GetMethod("AScroll_Change", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {1})
+                     sSeite = f.AText.Text
+                 End Sub)
+        Assert.Contains("No printers are installed.", Gui.Meldungen)
+        Assert.Equal("Bericht" & vbCrLf, sSeite)
     End Sub
 
     <Fact>
@@ -123,7 +160,7 @@ Public Class AuswertTests
         File.WriteAllLines(ModAuswert.K_IndexFile, {
             "<index>",
             "<telegramm datei=""a"">", "<geraetename>4711</geraetename>", "<geraetetyp>VC3</geraetetyp>",
-            "<datum>26-12-01</datum>", "<zeit>08:00:00</zeit>", "<fcode>0205</fcode>", "<battkap>85%</battkap>", "<battx>27-06-30</battx>", "</telegramm>",
+            "<datum>26-12-01</datum>", "<zeit>08:00:00</zeit>", "<fcode>8205</fcode>", "<battkap>85%</battkap>", "<battx>27-06-30</battx>", "</telegramm>",
             "<telegramm datei=""b"">", "<geraetename>4711</geraetename>", "<geraetetyp>VC3</geraetetyp>",
             "<datum>26-12-10</datum>", "<zeit>08:00:00</zeit>", "<fcode>0000</fcode>", "<battkap>80%</battkap>", "<battx>27-05-31</battx>", "</telegramm>"})
         Gui.Lauf(Sub()
@@ -132,7 +169,8 @@ Public Class AuswertTests
                      f.Show()
                      Application.DoEvents()
                      Assert.Equal(1, f.lvListe.Items.Count)
-                     Assert.Equal("V2-Ausfall, P-Sensor, P < Pmin", f.lvListe.Items(0).SubItems(3).Text)
+                     ' Das oberste Bit gehört zu keinem der Texte
+                     Assert.Equal("V2-Ausfall, P-Sensor, P < Pmin, (siehe Meldebuch)", f.lvListe.Items(0).SubItems(3).Text)
                      ModAuswert.ListeArt = ModAuswert.kListeArtBatterie
                      f = New FrmListe()
                      f.Show()

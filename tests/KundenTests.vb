@@ -170,6 +170,7 @@ Public Class KundenTests
     Public Sub KunEditOkVerweigertLeereTelefonnummer()
         ModKunden.KunIni(Ordner())
         Gui.Meldungen.Clear()
+        Dim sKenn As String = Nothing
         Dim ergebnis As DialogResult = Gui.LaufMit(Function()
                                                         ModKunden.bKunNeu = True
                                                         ModKunden.bKunTemp = False
@@ -180,10 +181,17 @@ Public Class KundenTests
                                                         f.EdKenn.Text = "S09"
                                                         f.EdGer.SelectedIndex = 1
                                                         f.BefEdOK.PerformClick()
+                                                        ' Nach der Meldung ist der Dialog wieder aktiv: die Eingabe bleibt
+                                                        For i As Integer = 1 To 10
+                                                            Application.DoEvents()
+                                                            Threading.Thread.Sleep(100)
+                                                        Next
+                                                        sKenn = f.EdKenn.Text
                                                         Return f.DialogResult
                                                     End Function)
         Assert.Contains("Telefonnummer fehlt", Gui.Meldungen)
         Assert.NotEqual(DialogResult.OK, ergebnis)
+        Assert.Equal("S09", sKenn)
         Assert.Empty(ModKunden.KunTab)
     End Sub
 End Class

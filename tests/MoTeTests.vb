@@ -105,15 +105,27 @@ Public Class MoTeTests
     <Fact>
     Public Sub SeiteEinrichtenSpeichertTwips()
         AuswertTests.Ordner()
+        Gui.Meldungen.Clear()
+        Dim sLinks As String = Nothing
         Gui.Lauf(Sub()
                      Dim f As New FrmSeite()
                      f.Show()
                      f.SOben.Text = 1.5.ToString()
+                     ' ein leerer Rand wird gemeldet; wieder aktiv, behält der Dialog die Eingabe
+                     f.SLinks.Text = ""
+                     f.BefOK.PerformClick()
+                     For i As Integer = 1 To 10
+                         Application.DoEvents()
+                         Threading.Thread.Sleep(100)
+                     Next
+                     sLinks = f.SLinks.Text
                      f.SLinks.Text = 2.ToString()
                      f.SSize.SelectedIndex = 2
                      f.SAbstand.SelectedIndex = 2
                      f.BefOK.PerformClick()
                  End Sub)
+        Assert.Contains("Bitte die Ränder als Zahl in cm eingeben", Gui.Meldungen)
+        Assert.Equal("", sLinks)
         ModEinst.EinstIni()
         ModEinst.EinstLaden()
         Assert.Equal({850S, 1134S, 11S, 30S}, {Einst.SObenTwips, Einst.SLinksTwips, Einst.SSizeDots, Einst.SAbstandTwips})
