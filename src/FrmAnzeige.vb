@@ -109,6 +109,7 @@ Err_:
         End If
         Exit Sub
 Err_:
+        FileClose(Datei)
         MsgBox("Fehler beim Einlesen von" & vbLf & Anzeige.DateiName, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Datei laden")
         Exit Sub
         Resume Next

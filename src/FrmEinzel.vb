@@ -170,8 +170,9 @@ Friend Class FrmEinzel
         ' The edit forms are closed before the modal fetch dialog opens.
         Call FrmKunEdit_Close()
 
-        Dim f As New FrmAbruf
-        f.ShowDialog(Me)
+        Using f As New FrmAbruf
+            f.ShowDialog(Me)
+        End Using
 
         ' This form closes when the fetch dialog returns, whatever its result.
         Me.Close()

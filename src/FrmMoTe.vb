@@ -106,7 +106,7 @@ Friend Class FrmMoTe
 
         Dim Settings As ModEinst.TSettingsTyp = SettingsLaden()
         With Settings
-            .MainState = CUInt(Me.WindowState)
+            .MainState = (Me.WindowState = FormWindowState.Maximized)
             ' The position is saved only in the Normal state, so a maximized or minimized window
             ' keeps the last normal position.
             If Me.WindowState = FormWindowState.Normal Then
@@ -175,8 +175,8 @@ Friend Class FrmMoTe
                 FrmAsm.Show()
             Finally
                 Cursor = Cursors.Default
+                bAuswertungGeklickt = False
             End Try
-            bAuswertungGeklickt = False
         End If
 	End Sub
 

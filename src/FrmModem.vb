@@ -56,8 +56,9 @@ Friend Class FrmModem
         ModEinst.AbrufSettingsSichern(FSet)
 
         ' Blocks until the readout window closes; only then does this dialog close.
-        Dim a As New FrmAbruf
-        a.ShowDialog(Me)
+        Using a As New FrmAbruf
+            a.ShowDialog(Me)
+        End Using
 
         Close()
     End Sub

@@ -1704,8 +1704,12 @@ Module ModAbruf
                     End If
                 Next iKan
                 FAbruf.Prot = 0
-                ' An init failure ends the single call without a retry.
-                If Not ModemIni(frm, True) Then Exit Sub
+                ' An init failure ends the single call without a retry; its log line shows why.
+                If Not ModemIni(frm, True) Then
+                    FAbruf.Fehler = True
+                    PrintLine(LogFile, LogText)
+                    Exit Sub
+                End If
                 If Not ModemDial(frm) Then
                     FAbruf.FehlerLast = True
                     ModemStopp(frm)
@@ -1734,6 +1738,7 @@ Module ModAbruf
             PrintLine(LogFile, "Einzelabruf abgearbeitet, Uhrzeit: " & TimeOfDay)
         Catch ex As Exception
             MyLogging.WriteExceptionLog(ex)
+            FAbruf.Fehler = True
         Finally
             PrintLine(LogFile, New String("*"c, 65))
             FileClose(LogFile)

@@ -203,6 +203,8 @@ Module ModAnzeige
             Exit Sub
         End If
 Fehler:
+        ' No file is open, so the form must not page through it.
+        Anzeige.Seitenzahl = 0
         MessageBox.Show("Fehler beim Einlesen von" & VB.Chr(10) & Anzeige.DateiName, "Datei laden", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Exit Sub
         Resume Next

@@ -223,7 +223,7 @@ Public Module ModAuswert
                                 mZwei = False
                             End If
                             Dim vien As Short
-                            If InStr(sPos, MonSatz, ";") <> 0 Then vien = InStr(sPos, MonSatz, ";") - 1 _
+                            If InStr(sPos, MonSatz, ";") <> 0 Then vien = InStr(sPos, MonSatz, ";") - sPos _
                             Else vien = Len(MonSatz) - sPos + 1
                             MonSatz = Mid(MonSatz, sPos, vien)
                         End If
@@ -359,19 +359,21 @@ Public Module ModAuswert
                 ' Whole lines are copied, commas and quotes included.
                 sZeile = LineInput(VIPut)
                 PrintLine(VIOut, sZeile)
-                ' The first form feed follows 60 lines. Because the counter restarts at 1 and is
-                ' then incremented, every later page holds 59 lines.
+                ' A form feed follows every 60 lines.
                 If iZeile = 60 Then
                     PrintLine(VIOut, Chr(12))
-                    iZeile = 1
+                    iZeile = 0
                 End If
                 iZeile = iZeile + 1
             Loop
             Auftrag.Fehler = 0
-            FileClose(VIPut)
-            FileClose(VIOut)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            ' VIOut is still 0 when the source could not be opened, and FileClose(0) would close
+            ' every file.
+            FileClose(VIPut)
+            If VIOut <> 0 Then FileClose(VIOut)
         End Try
     End Sub
 

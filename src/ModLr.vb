@@ -44,9 +44,12 @@ Module ModLr
             For k = 0 To 2
                 Try
                     FileOpen(fHandle, sFileStatus, OpenMode.Output)
-                    PrintLine(fHandle, Chr(48 + AbrufLaeuft) & ";" & FAbruf.AbrZeit.ToString("dd/MM/yyyy") & ";" & FAbruf.AbrZeit.ToString("HH:mm"))
+                    PrintLine(fHandle, If(AbrufLaeuft, "1", "0") & ";" & FAbruf.AbrZeit.ToString("dd/MM/yyyy") & ";" & FAbruf.AbrZeit.ToString("HH:mm"))
                     Exit Sub
                 Catch ex As Exception
+                    ' Closed again, so the next attempt can open the same number.
+                    FileClose(fHandle)
+                    MyLogging.WriteExceptionLog(ex)
                     Delay(0.1)
                 End Try
             Next

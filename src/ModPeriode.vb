@@ -47,7 +47,7 @@ Module ModPeriode
             MyLogging.WriteExceptionLog(ex)
             If MsgBox("Datei MOTE_ABR.CFG ist fehlerhaft." & vbLf &
                       "Bitte Angaben für periodischen Abruf prüfen.",
-                      MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.OkCancel, "Default-Einstellung") = MsgBoxResult.Cancel Then End
+                      MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "Default-Einstellung") = MsgBoxResult.Cancel Then End
             ' Ok replaces any partly read data with defaults; Cancel ends the program.
             PeriodeIni()
         Finally

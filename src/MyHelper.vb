@@ -230,6 +230,8 @@ Public Class MyHelper
         Using g As Graphics = ctrlParent.CreateGraphics
             g.DrawEllipse(objOval, left, top, w, h)
         End Using
+        objBrush.Dispose()
+        objOval.Dispose()
     End Sub
 
 
@@ -288,16 +290,16 @@ Public Class MyHelper
     End Sub
 
     Private Shared Sub BtnPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        PaintButton(CType(sender, Button), e.Graphics, e.ClipRectangle, False)
+        PaintButton(CType(sender, Button), e.Graphics, CType(sender, Button).ClientRectangle, False)
     End Sub
 
     Private Shared Sub BtnPaint_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
-        PaintButton(CType(sender, Button), e.Graphics, e.ClipRectangle, True)
+        PaintButton(CType(sender, Button), e.Graphics, CType(sender, Button).ClientRectangle, True)
     End Sub
 
     Private Shared Sub PaintButton(ByVal btn As Button, ByVal graphics As Graphics, ByVal rect As Rectangle, ByVal bMouseOver As Boolean)
 
-        ' After the two-pixel inset below, a clip rectangle narrower than 4 pixels would be empty.
+        ' After the two-pixel inset below, a button narrower than 4 pixels would be empty.
         If rect.Height < 4 OrElse rect.Width < 4 Then Return
         ' The Silver clear leaves a two-pixel frame around the inset face.
         graphics.Clear(Color.Silver)
@@ -305,10 +307,10 @@ Public Class MyHelper
         rect.Inflate(-2, -2)
 
         Dim frontCol As Color = Color.White
-        ' A Pen is built only to read the system brush's colour.
+        ' The system brushes are solid, so their colour is read directly.
         Dim backCol As Color = If(bMouseOver, _
-                                  New Pen(C_BtnFill_MouseMove).Color, _
-                                  New Pen(C_BtnFill_MouseLeave).Color)
+                                  CType(C_BtnFill_MouseMove, SolidBrush).Color, _
+                                  CType(C_BtnFill_MouseLeave, SolidBrush).Color)
 
         If rect.Height > 0 AndAlso rect.Width > 0 Then
             If bMouseOver Then
@@ -337,6 +339,7 @@ Public Class MyHelper
         End If
         ' Draw border
         graphics.DrawRectangle(borderPen, rect)
+        borderPen.Dispose()
 
         ' Get client are of button pushing slightly to the right
         ' to make room for the image
@@ -379,6 +382,7 @@ Public Class MyHelper
             graphics.DrawImage(btn.Image, imageRect, _
                 0, 0, btn.Image.Width, btn.Image.Height, _
                 GraphicsUnit.Pixel, attr)
+            attr.Dispose()
         End If
 
         ' Prepare color for entering text

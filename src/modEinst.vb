@@ -93,7 +93,7 @@ Module ModEinst
             End With
         Else
             If MsgBox("Datei '" & C_MotePar_CFG & "' ist noch nicht angelegt." & vbLf &
-                      "Bitte als erstes 'Einstellung' bearbeiten.", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Default-Einstellung") = MsgBoxResult.Cancel Then
+                      "Bitte als erstes 'Einstellung' bearbeiten.", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, MsgBoxStyle), "Default-Einstellung") = MsgBoxResult.Cancel Then
                 EinstLaden = False
                 Exit Function
             End If
@@ -103,7 +103,8 @@ Module ModEinst
 
 EinstLadenFehler:
         If MsgBox("Datei '" & C_MotePar_CFG & "' ist fehlerhaft." & vbLf &
-                  "Bitte als erstes 'Einstellung' bearbeiten.", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Default-Einstellung") = MsgBoxResult.Cancel Then
+                  "Bitte als erstes 'Einstellung' bearbeiten.", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, MsgBoxStyle), "Default-Einstellung") = MsgBoxResult.Cancel Then
+            FileClose(sFile)
             EinstLaden = False
             Exit Function
         Else
@@ -129,6 +130,7 @@ EinstLadenFehler:
         Exit Sub
 
 EinstSpeichernFehler:
+        FileClose(sFile)
         MsgBox("Datei '" & C_MotePar_CFG & "' konnte nicht gespeichert werden", CType(MsgBoxStyle.Exclamation, MsgBoxStyle))
         Exit Sub
         Resume Next
@@ -136,6 +138,8 @@ EinstSpeichernFehler:
     Sub EinstIni()
         With Einst
             .Initialize()
+            ' The defaults are those of the current version, so no upgrade step replaces them.
+            .Vers = K_EinstVers
             .DPort = 1
             .DBaud = 2
             .bDBlue = False

@@ -105,7 +105,7 @@ Public Class AbrufJobTests
         End Try
         Assert.Contains("LR-gesteuerter Abrufauftrag gestartet", Protokoll())
         Assert.EndsWith("Alle Messtellen wurden fehlerfrei abgerufen !" & vbCrLf & New String("*"c, 65) & vbCrLf, Protokoll())
-        Assert.StartsWith("1;", File.ReadAllText(Path.Combine(s, "STATUS.TLR")).Replace("/", "1"))
+        Assert.StartsWith("1;", File.ReadAllText(Path.Combine(s, "STATUS.TLR")))
         Assert.Contains(Einst.VExport, File.ReadAllText(Path.Combine(s, "NEUDATA.TLR")))
     End Sub
 
