@@ -123,6 +123,7 @@ Module ModAnzeige
         Dim bBereich As Boolean = p.PrinterSettings.PrintRange = PrintRange.SomePages
         Do
             count = 0
+            Dim bZeichnen As Boolean = Not bBereich Or _iPage >= p.PrinterSettings.FromPage
             ' Read each line of the file.
             While count < linesPerPage
                 line = _streamToPrint.ReadLine()
@@ -137,11 +138,11 @@ Module ModAnzeige
                 ' number of lines printed and the height of the font.
                 yPos = topMargin + (count * _printFont.GetHeight(e.Graphics))
                 ' Write the line.
-                If Not bBereich Or _iPage >= p.PrinterSettings.FromPage Then e.Graphics.DrawString(line, _printFont, Brushes.Black, xPos, yPos, New StringFormat)
+                If bZeichnen Then e.Graphics.DrawString(line, _printFont, Brushes.Black, xPos, yPos, New StringFormat)
                 ' Increment the number of lines printed.
                 count += 1
             End While
-            If Not bBereich Or _iPage >= p.PrinterSettings.FromPage Or _streamToPrint.Peek() = -1 Then Exit Do
+            If bZeichnen Or _streamToPrint.Peek() = -1 Then Exit Do
             _iPage = _iPage + 1
         Loop
 
