@@ -358,7 +358,7 @@ IndexToIndexSatzFehler:
             PrintLine(iDatei, FehlerBitToText(iDummi, bAlt))
             iZeile = iZeile + 1
             If iZeile = 60 Then
-                PrintLine(iDatei, Chr(12))
+                PrintLine(iDatei, Chr(K_FF))
                 iZeile = 0
             End If
             Do While iDummi <> 0
@@ -366,7 +366,7 @@ IndexToIndexSatzFehler:
                 PrintLine(iDatei, Space(43) & FehlerBitToText(iDummi, bAlt))
                 iZeile = iZeile + 1
                 If iZeile = 60 Then
-                    PrintLine(iDatei, Chr(12))
+                    PrintLine(iDatei, Chr(K_FF))
                     iZeile = 0
                 End If
             Loop
@@ -528,7 +528,7 @@ WriteFehlerFileFehlerFile:
             PrintLine(iDatei, DatumJJMTToTMJJ(liLief.SubItems(3).Text))
             iZeile = iZeile + 1
             If iZeile = 60 Then
-                PrintLine(iDatei, Chr(12))
+                PrintLine(iDatei, Chr(K_FF))
                 iZeile = 0
             End If
         Next

@@ -146,7 +146,7 @@ Module ModAbruf
                 'A) 1-Zeilen-Antwort
             Case K_RxMode1Z
                 RxES1 = RxES1 & ZStr
-                If Zasc = 10 Then
+                If Zasc = K_LF Then
                     RxMode = 0
                     'Mitschreiben der "/"-Ausgabe (AReadScreen)
                     If Left(RxES1, 1) = "/" Then
@@ -154,16 +154,16 @@ Module ModAbruf
                     End If
                     If bAzLog Then LogText = LogText & "(A=" & VB6.Format(DateAndTime.Timer - RxZeit, "Fixed") & ") "
                 End If
-                If Zasc = 13 And Left(RxES1, 2) = "?0" Then RxMode = 0 'Ausnahme: VC-Zeit darf kein LF geben!
+                If Zasc = K_CR And Left(RxES1, 2) = "?0" Then RxMode = 0 'Ausnahme: VC-Zeit darf kein LF geben!
 
                 'B) 2-Zeilen-Antwort
             Case K_RxMode2Z
                 ' Mode 20 collects the first line and mode 21 the second, dropping CR in both.
                 ' RxES1 ends up as both lines joined without line ends.
-                If Zasc = 10 Then RxMode = 21 Else If Zasc <> 13 Then RxES1 = RxES1 & ZStr
+                If Zasc = K_LF Then RxMode = 21 Else If Zasc <> K_CR Then RxES1 = RxES1 & ZStr
 
             Case 21
-                If Zasc = 10 Then RxMode = 0 Else If Zasc <> 13 Then RxES1 = RxES1 & ZStr
+                If Zasc = K_LF Then RxMode = 0 Else If Zasc <> K_CR Then RxES1 = RxES1 & ZStr
 
                 'C) DatenBlock
             Case K_RxModeData
@@ -177,7 +177,7 @@ Module ModAbruf
                 j = j Xor Zasc
                 Select Case Zasc
 
-                    Case 10
+                    Case K_LF
                         '... am Block-Ende:
                         Print(DataFile, Left(RxES2.Value, RxAnz))
                         If RxAnz > 8 Then
@@ -187,10 +187,10 @@ Module ModAbruf
                         End If
                         System.Windows.Forms.Application.DoEvents()
                         RxAnz = 0
-                    Case 2
+                    Case K_STX
                         '... zu Blockbeginn:
                         j = 0
-                    Case 3
+                    Case K_ETX
                         '... am BCC-Byte:
                         RxMode = 31
                 End Select
@@ -213,7 +213,7 @@ Module ModAbruf
                 'D) FTL-Modus (Dateiübertragung)
             Case K_RxModeFTL
                 ' A CR before any other character is ignored and does not end reception.
-                If Zasc = 13 Then
+                If Zasc = K_CR Then
                     If RxAnz > 0 Then
                         If (RxAnz > 10) Then
                             frm.SetRxText(Left(RxES2.Value, 10) & TogglePktStr())
@@ -231,12 +231,12 @@ Module ModAbruf
 
                 'E) unterschiedliche Filterung der Echo- und Antwort-Zeichen
             Case K_RxModeDial
-                If Zasc = 10 Then
+                If Zasc = K_LF Then
                     ' The first LF after dialing restarts the timeout, and the next line is taken
                     ' as the result.
                     RxZeit = DateAndTime.Timer
                     RxMode = 21 '2-Zeilen-Antwort erwartet
-                ElseIf Zasc <> 13 Then
+                ElseIf Zasc <> K_CR Then
                     RxES1 = RxES1 & ZStr
                 End If
 
@@ -1976,7 +1976,7 @@ Module ModAbruf
         If RxError > 0 Then Exit Sub
         ' Sent only after an error-free reply. No answer is awaited here; reception is armed
         ' afterwards by IECKanalDaten.
-        sAnfrage = Chr(6) & "0 0"
+        sAnfrage = Chr(K_ACK) & "0 0"
         frm.SetTxText(frm.GetTxText() & "<ACK>0 0")
         System.Windows.Forms.Application.DoEvents()
         SeriellSendCrLf(frm, sAnfrage)
@@ -1985,7 +1985,7 @@ Module ModAbruf
 
     Private Sub IECSrBreak(ByVal frm As FrmAbruf)
         ' The last byte is the block check over 'B', '0' and ETX: 66 Xor 48 Xor 3 = 113 = 'q'.
-        Dim sBefehl As String = Chr(1) & "B0" & Chr(3) & "q"
+        Dim sBefehl As String = Chr(K_SOH) & "B0" & Chr(K_ETX) & "q"
         frm.SetTxText("<SOH>B0<ETX>q")
         System.Windows.Forms.Application.DoEvents()
         SeriellSend(frm, sBefehl)

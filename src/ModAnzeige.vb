@@ -130,7 +130,7 @@ Module ModAnzeige
                 If line Is Nothing Then Exit While
                 ' A line starting with a form feed ends the page. That line is consumed and not
                 ' printed.
-                If Left(line, 1) = Chr(12) Then
+                If Left(line, 1) = Chr(K_FF) Then
                     ' Formfeed
                     Exit While
                 End If
@@ -206,7 +206,7 @@ Module ModAnzeige
 Fehler:
         ' No file is open, so the form must not page through it.
         Anzeige.Seitenzahl = 0
-        MessageBox.Show("Fehler beim Einlesen von" & VB.Chr(10) & Anzeige.DateiName, "Datei laden", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("Fehler beim Einlesen von" & VB.Chr(K_LF) & Anzeige.DateiName, "Datei laden", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Exit Sub
         Resume Next
     End Sub

@@ -279,7 +279,7 @@ Public Module ModAuswert
         For icl As Integer = 1 To Len(KanSer)
             Dim ik As Short = Asc(Mid(KanSer, icl, 1)) And 127
             If Mid(abst, ik + 1, 1) = "0" Then
-                If ik = 32 Then
+                If ik = K_SP Then
                     Mid(KanSer, icl, 1) = "-"
                 Else
                     Mid(KanSer, icl, 1) = "$"
@@ -361,7 +361,7 @@ Public Module ModAuswert
                 PrintLine(VIOut, sZeile)
                 ' A form feed follows every 60 lines.
                 If iZeile = 60 Then
-                    PrintLine(VIOut, Chr(12))
+                    PrintLine(VIOut, Chr(K_FF))
                     iZeile = 0
                 End If
                 iZeile = iZeile + 1

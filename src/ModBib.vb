@@ -77,7 +77,7 @@ Fehler:
         Ls = Len(S)
         For l = Ls To 1 Step -1
             If Mid(S, l, 1) = Chr(0) Then
-                Mid(S, l, 1) = Chr(32)
+                Mid(S, l, 1) = Chr(K_SP)
             Else
                 Exit For
             End If
@@ -91,7 +91,7 @@ Fehler:
         Dim Ls, l As Short
         Ls = Len(S)
         For l = Ls To 1 Step -1
-            If Mid(S, l, 1) = Chr(32) Then
+            If Mid(S, l, 1) = Chr(K_SP) Then
                 Mid(S, l, 1) = Chr(0)
             Else
                 Exit For
