@@ -112,8 +112,8 @@ Friend Class FrmAbruf
     ''' <summary>
     ''' Microsoft.VisualBasic.Timer counts seconds since midnight, so a reading below RxZeit means
     ''' midnight has passed and a day is added. For example, with RxZeit 86398 and a reading of 3,
-    ''' the elapsed time is 86403 - 86398 = 5 s. The limit is 100 s when RxMode is 120 and 5 s
-    ''' otherwise; reaching it sets RxError to &amp;H80.
+    ''' the elapsed time is 86403 - 86398 = 5 s. The limit is K_DialTimeout (100 s) while dialing
+    ''' and K_RxTimeout (5 s) otherwise; reaching it sets RxError to &amp;H80.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Timer1.Tick
         Dim Dat As Single
@@ -121,7 +121,7 @@ Friend Class FrmAbruf
         If RxMode > 0 Then
             Dat = CSng(Microsoft.VisualBasic.Timer)
             If Dat < RxZeit Then Dat = Dat + 86400.0F
-            If Dat >= RxZeit + (If(RxMode = 120, 100.0F, 5.0F)) Then
+            If Dat >= RxZeit + (If(RxMode = K_RxModeDial, K_DialTimeout, K_RxTimeout)) Then
                 RxError = &H80
             End If
         End If

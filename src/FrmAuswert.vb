@@ -226,13 +226,13 @@ Partial Public Class FrmAuswert
     End Sub
 
     Private Sub BefBatterie_Click(eventSender As Object, eventArgs As EventArgs) Handles BefBatterie.Click
-        ListeArt = 0
+        ListeArt = kListeArtBatterie
         Dim Form As New FrmListe
         Form.Show()
     End Sub
 
     Private Sub BefFehler_Click(eventSender As Object, eventArgs As EventArgs) Handles BefFehler.Click
-        ListeArt = 1
+        ListeArt = kListeArtFehler
         Dim Form As New FrmListe
         Form.Show()
     End Sub

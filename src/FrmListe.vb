@@ -29,10 +29,10 @@ Partial Friend Class FrmListe
 	End Sub
 
 	Private Sub ListeErstellen()
-		' ListeArt 0 builds the battery list; any other value builds the error flag list. The
+		' kListeArtBatterie builds the battery list; any other value builds the error flag list. The
 		' report is written right after the list is filled and sorted, so it follows the default
 		' sort order. Later column clicks do not change the file.
-		If ListeArt = 0 Then
+		If ListeArt = kListeArtBatterie Then
 			Call IndexToBatterie()
 			Anzeige.DateiName = Einst.VAktuell & "\Battwechsel.txt"
 			Call WriteBatterieFile(Anzeige.DateiName)
@@ -45,7 +45,7 @@ Partial Friend Class FrmListe
 
 	Private Sub FrmListe_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		lvListe.Items.Clear()
-		If ListeArt = 0 Then
+		If ListeArt = kListeArtBatterie Then
 			ListeHeader = "Batteriewechselliste"
 		Else
 			ListeHeader = "Fehlerflagliste"
@@ -337,7 +337,8 @@ IndexToIndexSatzFehler:
         PrintLine(iDatei)
         PrintLine(iDatei, "Name/Gerätecode          Gerät     F-Code  Fehlertext")
         PrintLine(iDatei, New String("-", 59))
-        ' Counts the eight header lines already printed. A form feed follows every 60 lines.
+        ' Counts the eight header lines already printed. A form feed follows every K_DruZeilen
+        ' lines.
         iZeile = 8
         For Each liLief In lvListe.Items
             ' Column widths are 25, 10 and 8, with at least one space so long values stay
@@ -357,7 +358,7 @@ IndexToIndexSatzFehler:
             iDummi = iFCode
             PrintLine(iDatei, FehlerBitToText(iDummi, bAlt))
             iZeile = iZeile + 1
-            If iZeile = 60 Then
+            If iZeile = K_DruZeilen Then
                 PrintLine(iDatei, Chr(K_FF))
                 iZeile = 0
             End If
@@ -365,7 +366,7 @@ IndexToIndexSatzFehler:
                 ' Each further error bit goes on its own line under the Fehlertext column.
                 PrintLine(iDatei, Space(43) & FehlerBitToText(iDummi, bAlt))
                 iZeile = iZeile + 1
-                If iZeile = 60 Then
+                If iZeile = K_DruZeilen Then
                     PrintLine(iDatei, Chr(K_FF))
                     iZeile = 0
                 End If
@@ -527,7 +528,7 @@ WriteFehlerFileFehlerFile:
             Print(iDatei, liLief.SubItems(2).Text & Space(iStrLng))
             PrintLine(iDatei, DatumJJMTToTMJJ(liLief.SubItems(3).Text))
             iZeile = iZeile + 1
-            If iZeile = 60 Then
+            If iZeile = K_DruZeilen Then
                 PrintLine(iDatei, Chr(K_FF))
                 iZeile = 0
             End If

@@ -578,10 +578,10 @@ Module ModAbruf
     End Sub
 
     ''' <summary>
-    ''' Works through KunTab entries with Quit = 102 and sets Quit to 32 on success, so a repeat
-    ''' pass calls only stations that are still failing. Consecutive Sr entries with the same TelNr
-    ''' share one connection: SrDuo keeps the line up for the next entry, and SrSkip skips that
-    ''' entry after its predecessor failed.
+    ''' Works through KunTab entries with Quit = K_QuitAbrufen and sets Quit to K_QuitErledigt on
+    ''' success, so a repeat pass calls only stations that are still failing. Consecutive Sr entries
+    ''' with the same TelNr share one connection: SrDuo keeps the line up for the next entry, and
+    ''' SrSkip skips that entry after its predecessor failed.
     ''' </summary>
     Public Sub AbrufStationen(ByVal frm As FrmAbruf)
         FAbruf.SrDuo = False
@@ -590,7 +590,7 @@ Module ModAbruf
         FAbruf.FehlerLast = False
         Dim iKunde, iNext, iKan As Short
         For iKunde = 0 To KundenAnzahl - 1
-            If KunTab(iKunde).Quit = 102 And Not FAbruf.Break Then
+            If KunTab(iKunde).Quit = K_QuitAbrufen And Not FAbruf.Break Then
                 FAbruf.KundIdx = iKunde
                 FAbruf.MIni = KunTab(iKunde).MIni
                 FAbruf.Sr = KunTab(iKunde).Sr
@@ -611,7 +611,7 @@ Module ModAbruf
                     End If
                 Next iKan
                 FAbruf.Prot = 0
-                ' A skipped entry keeps Quit = 102 and is retried on the next pass.
+                ' A skipped entry keeps Quit = K_QuitAbrufen and is retried on the next pass.
                 If FAbruf.SrSkip Then
                     FAbruf.SrSkip = False
                     LogText = LogText & "Wahlwiederholung unzulässig "
@@ -642,7 +642,7 @@ Module ModAbruf
                         If FAbruf.Sr <> 0 Then
                             iNext = iKunde + 1
                             If iNext < KundenAnzahl Then
-                                If KunTab(iNext).Quit = 102 And KunTab(iNext).Sr <> 0 And KunTab(iNext).TelNr = KunTab(iKunde).TelNr Then FAbruf.SrSkip = True
+                                If KunTab(iNext).Quit = K_QuitAbrufen And KunTab(iNext).Sr <> 0 And KunTab(iNext).TelNr = KunTab(iKunde).TelNr Then FAbruf.SrSkip = True
                             End If
                         End If
                     End If
@@ -654,7 +654,7 @@ Module ModAbruf
                         If FAbruf.Sr <> 0 Then
                             iNext = iKunde + 1
                             If iNext < KundenAnzahl Then
-                                If KunTab(iNext).Quit = 102 And KunTab(iNext).Sr <> 0 And KunTab(iNext).TelNr = KunTab(iKunde).TelNr Then FAbruf.SrDuo = True
+                                If KunTab(iNext).Quit = K_QuitAbrufen And KunTab(iNext).Sr <> 0 And KunTab(iNext).TelNr = KunTab(iKunde).TelNr Then FAbruf.SrDuo = True
                             End If
                         End If
                         If FAbruf.SrDuo Then
@@ -671,7 +671,7 @@ Module ModAbruf
                     If FAbruf.FehlerLast Then
                         FAbruf.Fehler = True
                     Else
-                        KunTab(iKunde).Quit = 32
+                        KunTab(iKunde).Quit = K_QuitErledigt
                     End If
                 End If
                 PrintLine(LogFile, LogText)
@@ -764,7 +764,7 @@ Module ModAbruf
 
     Private Sub ErgebnisStationen()
         For Each oKunde As KundenTyp In KunTab
-            If oKunde.Quit = 102 Then PrintLine(LogFile, oKunde.Kenn)
+            If oKunde.Quit = K_QuitAbrufen Then PrintLine(LogFile, oKunde.Kenn)
         Next
     End Sub
 
@@ -851,7 +851,7 @@ Module ModAbruf
     Private Sub AbrufKanal(ByVal frm As FrmAbruf)
         If FAbruf.Kanal > FGerCfg.EGer(FAbruf.Ger).KanAnzahl Then
             LogText = LogText & "ist nicht definiert"
-        ElseIf FAbruf.EintragNr >= 30000 Or FAbruf.DateiNr >= 1000 Then
+        ElseIf FAbruf.EintragNr >= K_MlMaxE Or FAbruf.DateiNr >= K_MlMaxD Then
             LogText = LogText & "MELDLIST ist voll ! Autom. Abbruch"
             FAbruf.FehlerLast = True
             FAbruf.Break = True
@@ -923,11 +923,11 @@ Module ModAbruf
                 If FAbruf.Prot = 1 And Not FAbruf.FehlerLast Then
                     Delay(0.1)
                     v24geterror(frm)
-                    ' Port mode 1 is used only for the FTL exchange, and mode 0 is restored
-                    ' afterwards.
-                    v24setparams(frm, 1, FGerCfg.BaudTab(FAbruf.Baud))
+                    ' The FTL port settings are used only for the FTL exchange, and the IEC ones
+                    ' are restored afterwards.
+                    v24setparams(frm, FTLProt, FGerCfg.BaudTab(FAbruf.Baud))
                     FTLKanal(frm)
-                    v24setparams(frm, 0, FGerCfg.BaudTab(FAbruf.Baud))
+                    v24setparams(frm, IECProt, FGerCfg.BaudTab(FAbruf.Baud))
                 End If
                 FileClose(DataFile)
                 If FAbruf.FehlerLast Then Exit Sub
@@ -1490,7 +1490,7 @@ Module ModAbruf
             iBaud = Asc(Mid(RxES1, 5, 1)) - 66
             If iBaud >= 1 And iBaud <= 3 Then
                 iBaudNeu = iBaud
-                v24setparams(frm, 0, FGerCfg.BaudTab(iBaudNeu))
+                v24setparams(frm, IECProt, FGerCfg.BaudTab(iBaudNeu))
                 If Not FAbruf.Modem And Einst.bDBlue Then
                     v24write(frm, FGerCfg.sDBlueTab(iBaudNeu), CShort(Len(FGerCfg.sDBlueTab(iBaudNeu))))
                 End If
@@ -1512,7 +1512,7 @@ Module ModAbruf
             If Not FAbruf.Modem And Einst.bDBlue Then
                 v24write(frm, FGerCfg.sDBlueTab(FAbruf.Baud), CShort(Len(FGerCfg.sDBlueTab(FAbruf.Baud))))
             End If
-            v24setparams(frm, 0, FGerCfg.BaudTab(FAbruf.Baud))
+            v24setparams(frm, IECProt, FGerCfg.BaudTab(FAbruf.Baud))
         End If
     End Sub
 

@@ -359,8 +359,8 @@ Public Module ModAuswert
                 ' Whole lines are copied, commas and quotes included.
                 sZeile = LineInput(VIPut)
                 PrintLine(VIOut, sZeile)
-                ' A form feed follows every 60 lines.
-                If iZeile = 60 Then
+                ' A form feed follows every K_DruZeilen lines.
+                If iZeile = K_DruZeilen Then
                     PrintLine(VIOut, Chr(K_FF))
                     iZeile = 0
                 End If
