@@ -52,9 +52,9 @@ L0:
         AnzeigeSDateiSchließen()
         ' The height of a minimized window is not saved.
         If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
-            Dim Einst As TSettingsTyp = SettingsLaden()
-            Einst.AnzeigeSHeight = CShort(Me.Height)
-            WinSettingsSichern(Einst)
+            Dim EinstRec As TSettingsTyp = SettingsLaden()
+            EinstRec.AnzeigeSHeight = CShort(Me.Height)
+            WinSettingsSichern(EinstRec)
         End If
     End Sub
 
@@ -71,11 +71,11 @@ L0:
     Private Sub InitControls()
 
         Me.DoubleBuffered = MyHelper.InitThisForm(Me, False)
-        Dim Einst As TSettingsTyp = SettingsLaden()
+        Dim EinstRec As TSettingsTyp = SettingsLaden()
         ' A stored height is used only if it fits the working area. Otherwise the form takes two
         ' thirds of it, e.g. 1040 gives 693.
-        If Einst.AnzeigeSHeight < Screen.PrimaryScreen.WorkingArea.Height Then
-            Me.Height = Einst.AnzeigeSHeight
+        If EinstRec.AnzeigeSHeight < Screen.PrimaryScreen.WorkingArea.Height Then
+            Me.Height = EinstRec.AnzeigeSHeight
         Else
             Me.Height = Screen.PrimaryScreen.WorkingArea.Height * 2 / 3
         End If

@@ -14,7 +14,7 @@ Friend Class FrmDirekt
 	
 	Private Sub BefEinlesen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BefEinlesen.Click
 		Dim kan As Short
-		Dim sDummy As TSettingsTyp
+		Dim Settings As TSettingsTyp
 		
         _ctrlZeitraum.GetDtFromTo(FAbruf.DZeitBeg, FAbruf.DZeitEnd)
         ' An empty password becomes the default so it passes the length check. MaxLength is 6, so
@@ -46,30 +46,30 @@ Friend Class FrmDirekt
         Next 
 
 		' Sichern in Einst
-		sDummy = SettingsLaden()
+		Settings = SettingsLaden()
 		
-		With sDummy
+		With Settings
             .EVon = FAbruf.DZeitBeg
             .EBis = FAbruf.DZeitEnd
 			.EGer = FAbruf.DGer
-            For kan = 0 To sDummy.EKan.Length - 1
+            For kan = 0 To Settings.EKan.Length - 1
                 If .EKan.Length > kan Then .EKan(kan) = FAbruf.DKan(kan)
             Next
 		End With
 		
-		AbrufSettingsSichern(sDummy)
+		AbrufSettingsSichern(Settings)
 		
-		Dim abCfrm As New FrmAbruf
+		Dim FrmAbr As New FrmAbruf
 		' The dialog stays open behind the modal retrieval window and closes when that window
 		' returns.
-		abCfrm.ShowDialog(Me)
+		FrmAbr.ShowDialog(Me)
 		Me.Close()
 	End Sub
 	
     Private Sub FrmDirekt_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim i As Short
-        Dim sDummy As TSettingsTyp
-        sDummy = SettingsLaden()
+        Dim Settings As TSettingsTyp
+        Settings = SettingsLaden()
 
         ' Geräteliste
         For i = 0 To FGerCfg.EGerAnzahl - 1
@@ -80,15 +80,15 @@ Friend Class FrmDirekt
         With FAbruf
             .Initialize()
 
-            .DZeitBeg = sDummy.EVon
-            .DZeitEnd = sDummy.EBis
-            .DGer = sDummy.EGer
+            .DZeitBeg = Settings.EVon
+            .DZeitEnd = Settings.EBis
+            .DGer = Settings.EGer
 
             ' A stored device index past the current device list falls back to the first device.
             If .DGer >= FGerCfg.EGerAnzahl Then .DGer = 0
 
-            For i = 0 To sDummy.EKan.Length - 1
-                If .DKan.Length > i Then .DKan(i) = sDummy.EKan(i)
+            For i = 0 To Settings.EKan.Length - 1
+                If .DKan.Length > i Then .DKan(i) = Settings.EKan(i)
             Next
         End With
         _ctrlZeitraum.SetDtFromTo(FAbruf.DZeitBeg, FAbruf.DZeitEnd)
@@ -157,7 +157,7 @@ Friend Class FrmDirekt
         
     End Sub
     
-    Private Sub DGer_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles DGer.SelectedIndexChanged
+    Private Sub DGer_SelectedIndexChanged(sender As Object, e As EventArgs) Handles DGer.SelectedIndexChanged
         DKanSet()
     End Sub
         

@@ -1087,7 +1087,7 @@ Module ModAbruf
 
 
     'Filter (z.Zt. NUR TTGW vorgesehen)
-    Private Filter_Renamed As FilterTyp
+    Private Filter As FilterTyp
     Public Structure FilterTyp
         Dim Schritt As Short 'N=1,2,3()
         Dim Status As Boolean 'F/T
@@ -1234,7 +1234,7 @@ Module ModAbruf
     End Sub
 
     Public Sub FTLKanal(ByVal frm As FrmAbruf)
-        Filter_Renamed.Schritt = 0
+        Filter.Schritt = 0
         Dim sBefehl As String = "S0000"
         FTLZeile(frm, sBefehl)
         If FAbruf.FehlerLast Then Exit Sub
@@ -1340,14 +1340,14 @@ Module ModAbruf
                 End If
             End If
             If UserBreak(-1) Then Exit Sub
-        Loop Until (iStatus And 1) Or Filter_Renamed.Schritt = 3
+        Loop Until (iStatus And 1) Or Filter.Schritt = 3
     End Sub
 
     Public Sub FilterDatumSet()
-        Filter_Renamed.DatumBeg = FAbruf.ZeitBeg.ToString("yyyyMMdd")
-        Filter_Renamed.DatumEnd = FAbruf.ZeitEnd.ToString("yyyyMMdd")
-        Filter_Renamed.Schritt = 1
-        Filter_Renamed.Status = True
+        Filter.DatumBeg = FAbruf.ZeitBeg.ToString("yyyyMMdd")
+        Filter.DatumEnd = FAbruf.ZeitEnd.ToString("yyyyMMdd")
+        Filter.Schritt = 1
+        Filter.Status = True
     End Sub
 
     ''' <summary>
@@ -1357,34 +1357,34 @@ Module ModAbruf
     ''' </summary>
     Private Function FilterDatum(ByRef Zeile As String) As Boolean
         Dim sDatum As String
-        If Filter_Renamed.Schritt = 0 Then Return True
+        If Filter.Schritt = 0 Then Return True
         If Left(Zeile, 3) = "K15" Or Left(Zeile, 3) = "K16" Then
             ' An all-zero date ends the records and stops output.
             If Mid(Zeile, 7, 6) = "000000" Then
-                Filter_Renamed.Schritt = 3
-                Filter_Renamed.Status = False
+                Filter.Schritt = 3
+                Filter.Status = False
             Else
                 ' Characters 7-12 hold ddMMyy. Years starting with 9 become 19xx and all others
                 ' 20xx, giving yyyyMMdd, so plain string comparison orders by date.
                 sDatum = If(Mid(Zeile, 11, 1) = "9", "19", "20") & Mid(Zeile, 11, 2) & Mid(Zeile, 9, 2) & Mid(Zeile, 7, 2)
-                Select Case Filter_Renamed.Schritt
+                Select Case Filter.Schritt
                     Case 1
-                        If sDatum <= Filter_Renamed.DatumEnd Then
-                            Filter_Renamed.Schritt = 2
-                            Filter_Renamed.Status = True
+                        If sDatum <= Filter.DatumEnd Then
+                            Filter.Schritt = 2
+                            Filter.Status = True
                         Else
-                            Filter_Renamed.Status = False
+                            Filter.Status = False
                         End If
                     Case 2
-                        If sDatum < Filter_Renamed.DatumBeg Then
-                            Filter_Renamed.Schritt = 3
-                            Filter_Renamed.Status = False
+                        If sDatum < Filter.DatumBeg Then
+                            Filter.Schritt = 3
+                            Filter.Status = False
                         End If
                     Case 3
                 End Select
             End If
         End If
-        Return Filter_Renamed.Status
+        Return Filter.Status
     End Function
 
     Private Sub FTLEnde(ByVal frm As FrmAbruf, ByRef Tx As String)
@@ -1760,7 +1760,7 @@ Module ModAbruf
         End If
     End Function
 
-    Public Sub AbrufEinz_el(ByVal frm As FrmAbruf)
+    Public Sub AbrufEinzelAlt(ByVal frm As FrmAbruf)
         Dim iKan As Short
         Dim bReOpenFehler As Boolean = False
         Delay(0.25)
