@@ -16,7 +16,6 @@ Friend Class FrmAnzeige
         '-------------------------------------------------------------------
         'Aufgabe....: Löscht die Datei
         '-------------------------------------------------------------------
-        Const Self As String = "Löschen"
         Dim NewFile As String
         Dim UPos As Short
 
@@ -67,7 +66,6 @@ Err_:
         '-------------------------------------------------------------------
         'Aufgabe....: Stellt den Inhalt der Datei dar.
         '-------------------------------------------------------------------
-        Const Self As String = "Datei einlesen"
         Dim Datei As Short
         Dim Text As String
         Dim i, k As Short

@@ -24,7 +24,6 @@ Partial Friend Class FrmEht
     End Sub
     Private Sub FrmEht_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         Dim VorherZu As Boolean
         ' A running timer means the log is still open and the device has not had "close".
@@ -60,7 +59,7 @@ Partial Friend Class FrmEht
         lblLog.Text = ""
 
         ' Log File öffnen
-        s = CStr(Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT"))
+        s = Path.Combine(IniFileUtils.GetConfigFilePath(), "MOTE_ABR.TXT")
         ' If the log cannot be opened, no header is written and polling does not start.
         If Not DateiTAOpen(s, LogFile) Then Return False
 

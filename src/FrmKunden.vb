@@ -87,7 +87,7 @@ Partial Class FrmKunden
 	Private Sub BefEditieren_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BefEditieren.Click
 		' Whether an entry is selected is checked through ModKunden.Kunde after the call, not
 		' through the returned item.
-		Dim lvItem As System.Windows.Forms.ListViewItem = _pMoteKuLi.GetSelectedItem(True)
+		_pMoteKuLi.GetSelectedItem(True)
         If ModKunden.Kunde IsNot Nothing Then
 			ModKunden.bKunNeu = False
             ModKunden.bKunTemp = False
@@ -115,7 +115,7 @@ Partial Class FrmKunden
     End Sub
 
     Private Sub BefMarkieren_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BefMarkieren.Click
-		Dim lvItem As System.Windows.Forms.ListViewItem = _pMoteKuLi.GetSelectedItem(True)
+		_pMoteKuLi.GetSelectedItem(True)
         If ModKunden.Kunde Is Nothing Then
         Else
             ModKunden.Kunde.Mark = Not ModKunden.Kunde.Mark

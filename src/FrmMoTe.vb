@@ -97,10 +97,6 @@ Friend Class FrmMoTe
     ''' Programm wird geschlossen
     ''' </summary>
     Private Sub FrmMoTe_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Cancel is written back unchanged, so closing is never stopped here.
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-
         'zufällig eine Kundenliste geladen ?
         KunTabEntfernen()
 
@@ -115,8 +111,6 @@ Friend Class FrmMoTe
             End If
             WinSettingsSichern(Settings)
         End With
-
-        eventArgs.Cancel = Cancel
     End Sub
 
 

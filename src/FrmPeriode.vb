@@ -97,8 +97,6 @@ Friend Class FrmPeriode
     Private Sub PMin_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
 
         Dim wert As Short = Asc(eventArgs.KeyChar)
-        Dim Index As Short = GetIndexOfSender(PMin, eventSender)
-
         Select Case wert
             ' Only backspace, space and the digits 0-9 pass. Any other key is replaced by Chr(0)
             ' and marked handled.
@@ -125,8 +123,6 @@ Friend Class FrmPeriode
     Private Sub PStd_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
 
         Dim wert As Short = Asc(eventArgs.KeyChar)
-        Dim Index As Short = GetIndexOfSender(PStd, eventSender)
-
         Select Case wert
             Case 8, 32, 48 To 57
             Case Else : wert = 0
@@ -150,8 +146,6 @@ Friend Class FrmPeriode
     Private Sub PTag_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
 
         Dim wert As Short = Asc(eventArgs.KeyChar)
-        Dim Index As Short = GetIndexOfSender(PTag, eventSender)
-
         Select Case wert
             Case 8, 32, 48 To 57
             Case Else : wert = 0

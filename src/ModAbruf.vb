@@ -1,5 +1,3 @@
-Imports VBCallBacks
-
 Imports System.Threading
 Imports Microsoft.VisualBasic.FileIO
 Imports Microsoft.VisualBasic.Compatibility
@@ -25,7 +23,7 @@ Module ModAbruf
     Public RxES1 As String = ""
     Public RxES2 As New VB6.FixedLengthString(K_RxMax + 5)
     Public RxAnz As Short
-    Public TxTS As String = CStr(0)
+    Public TxTS As String = "0"
 
     Public TxNr As Short
     Public TxAnz As Short
@@ -1159,9 +1157,7 @@ Module ModAbruf
     ''' Busy-waits until the transmit queue is empty and returns only then.
     ''' </summary>
     Private Sub TxEndeWarten(ByVal frm As FrmAbruf)
-        Dim i As Integer
         Do Until v24tempty(frm)
-            i += 1
         Loop
     End Sub
 

@@ -297,10 +297,10 @@ Public Module ModAuswert
             lab = lab & Right(CStr(Year(Now)), 1)
         End If
 
-        Dim i2 As Short = Val(CStr(Month(Now)))
+        Dim i2 As Short = Month(Now)
         If i2 > 9 Then lab = lab & Chr(Asc("A") + (i2 - 10)) Else lab = lab & Chr(Asc("0") + i2)
 
-        i2 = Val(CStr(DateAndTime.Day(Now)))
+        i2 = DateAndTime.Day(Now)
         If i2 > 9 Then lab = lab & Chr(Asc("A") + (i2 - 10)) Else lab = lab & Chr(Asc("0") + i2)
         lab = System.IO.Path.Combine(Einst.VDaten, lab)
 

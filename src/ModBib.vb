@@ -292,7 +292,6 @@ Fehler:
     ''' </summary>
     Public Function BildeStringBC(ByRef Text As String) As String
         Dim n As Short
-        Dim Lng As Short = Len(Text)
         Dim xor_ As Short = 0
         Dim sBc As String
         For n = 1 To Len(Text)

@@ -201,12 +201,12 @@ Public Class MyHelper
     ''' </summary>
     Public Shared Function GetIndexOfSender(ByVal pArray() As Object, ByVal sender As Object) As Short
         Dim i As Short
-        For i = CShort(0) To CShort(pArray.Length - 1)
-            If CObj(pArray(i)) Is sender Then
+        For i = 0 To pArray.Length - 1
+            If pArray(i) Is sender Then
                 Return i
             End If
         Next
-        Return CShort(-1)
+        Return -1
     End Function
 
     ''' <summary>

@@ -131,7 +131,7 @@ EinstLadenFehler:
 
 EinstSpeichernFehler:
         FileClose(sFile)
-        MsgBox("Datei '" & C_MotePar_CFG & "' konnte nicht gespeichert werden", CType(MsgBoxStyle.Exclamation, MsgBoxStyle))
+        MsgBox("Datei '" & C_MotePar_CFG & "' konnte nicht gespeichert werden", MsgBoxStyle.Exclamation)
         Exit Sub
         Resume Next
     End Sub
@@ -195,13 +195,13 @@ EinstSpeichernFehler:
             End If
         Else
             If Not DirExist(Pfad) Then
-                MsgBox("Bitte überprüfen Sie das angegebene Verzeichnis! " & vbLf & Pfad, CType(MsgBoxStyle.Question, MsgBoxStyle), "Verzeichniskontrolle")
+                MsgBox("Bitte überprüfen Sie das angegebene Verzeichnis! " & vbLf & Pfad, MsgBoxStyle.Question, "Verzeichniskontrolle")
             End If
         End If
         Exit Sub
 
 ErrorzuVerzeichnis:
-        MsgBox("Verzeichnis " & Pfad & vbLf & "kann nicht angelegt werden", CType(MsgBoxStyle.Exclamation, MsgBoxStyle), "Verzeichnis anlegen")
+        MsgBox("Verzeichnis " & Pfad & vbLf & "kann nicht angelegt werden", MsgBoxStyle.Exclamation, "Verzeichnis anlegen")
         Exit Sub
         Resume Next
     End Sub
@@ -289,7 +289,7 @@ ErrorzuVerzeichnis:
             IniFileUtils.WriteConfigString(_sIniFile, sSection, "AnzeigeSHeight", pSettings.AnzeigeSHeight.ToString())
 
         Catch ex As Exception
-            MsgBox(tFbSD & vbLf & _sIniFile, CType(MsgBoxStyle.Critical, MsgBoxStyle), "INI-Datei speichern")
+            MsgBox(tFbSD & vbLf & _sIniFile, MsgBoxStyle.Critical, "INI-Datei speichern")
         End Try
     End Sub
     ''' <summary>
@@ -310,7 +310,7 @@ ErrorzuVerzeichnis:
                 IniFileUtils.WriteConfigString(_sIniFile, sSection, String.Format("Kan{0}", k), If(pSettings.EKan(k), "1", "0")) 'True = 1
             Next
         Catch ex As Exception
-            MsgBox(tFbSD & vbLf & _sIniFile, CType(MsgBoxStyle.Critical, MsgBoxStyle), "INI-Datei speichern")
+            MsgBox(tFbSD & vbLf & _sIniFile, MsgBoxStyle.Critical, "INI-Datei speichern")
         End Try
     End Sub
 
