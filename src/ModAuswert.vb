@@ -222,10 +222,10 @@ Public Module ModAuswert
                                 sPos = InStr(1, MonSatz, ";") + 1
                                 mZwei = False
                             End If
-                            Dim vien As Short
-                            If InStr(sPos, MonSatz, ";") <> 0 Then vien = InStr(sPos, MonSatz, ";") - sPos _
-                            Else vien = Len(MonSatz) - sPos + 1
-                            MonSatz = Mid(MonSatz, sPos, vien)
+                            Dim iLaenge As Short
+                            If InStr(sPos, MonSatz, ";") <> 0 Then iLaenge = InStr(sPos, MonSatz, ";") - sPos _
+                            Else iLaenge = Len(MonSatz) - sPos + 1
+                            MonSatz = Mid(MonSatz, sPos, iLaenge)
                         End If
                         Select Case UCase(MonSatz)
                             Case "DATEN" : Kanal = "D"
@@ -274,11 +274,11 @@ Public Module ModAuswert
         ' Each character of KanSer is looked up in this 128-entry mask by its 7-bit code (position
         ' code + 1). A "0" marks a character that must not stay in the file name: a space becomes
         ' "-", anything else becomes "$".
-        Dim abst As  _
+        Dim sErlaubt As  _
         String = "00000000000000000000000000000000010111111100010011111111110000001111111111111111111111111110000111111111111111111111111111110110"
         For icl As Integer = 1 To Len(KanSer)
             Dim ik As Short = Asc(Mid(KanSer, icl, 1)) And 127
-            If Mid(abst, ik + 1, 1) = "0" Then
+            If Mid(sErlaubt, ik + 1, 1) = "0" Then
                 If ik = K_SP Then
                     Mid(KanSer, icl, 1) = "-"
                 Else
@@ -378,7 +378,7 @@ Public Module ModAuswert
     End Sub
 
     Public Function IndexToAuftrag() As Boolean
-        Dim GerNam As Mote.GerCFG
+        Dim oGerCfg As Mote.GerCFG
         Dim Start As Integer, M As List(Of String)
         Dim MonSatz As String
         IndexToAuftrag = False
@@ -395,7 +395,7 @@ Public Module ModAuswert
                 If MonSatz.ToLower.Contains(MTid) Then Exit For
             Next
 
-            GerNam = New Mote.GerCFG
+            oGerCfg = New Mote.GerCFG
 
             For Start = Start + 1 To (M.Count - 1)
                 MonSatz = M(Start)
@@ -427,7 +427,7 @@ Public Module ModAuswert
                             Else
                                 GerName = MonSatz
                             End If
-                            Dim iSUIndex As Integer = GerNam.GerNameToIndex(GerName)
+                            Dim iSUIndex As Integer = oGerCfg.GerNameToIndex(GerName)
                         End If
                     Case "kanal"
                         Auftrag.KanName = MonSatz
@@ -437,10 +437,10 @@ Public Module ModAuswert
                         Auftrag.LenKanDatenNr = Len(MonSatz)
 
                         If Auftrag.GerName <> "SU2" Then
-                            Dim iSUIndex As Integer = GerNam.GerNameToIndex(Auftrag.GerName)
+                            Dim iSUIndex As Integer = oGerCfg.GerNameToIndex(Auftrag.GerName)
                             If iSUIndex <> -1 Then
-                                Dim iKanDatenNrIndex As Short = GerNam.KanDatenNrToIndex(iSUIndex, RTrim(Auftrag.KanDatenNr))
-                                If iKanDatenNrIndex <> -1 Then Auftrag.GerTypNr = GerNam.EKan(iSUIndex, iKanDatenNrIndex).TypNr
+                                Dim iKanDatenNrIndex As Short = oGerCfg.KanDatenNrToIndex(iSUIndex, RTrim(Auftrag.KanDatenNr))
+                                If iKanDatenNrIndex <> -1 Then Auftrag.GerTypNr = oGerCfg.EKan(iSUIndex, iKanDatenNrIndex).TypNr
                             End If
                         End If
 
